@@ -31,7 +31,7 @@ Public Class CExpenseData
     End Property
 
     Public Sub New(Optional ByVal id As Integer = 0)
-
+        _id = id
     End Sub
 
     ''' <summary>

@@ -16,7 +16,7 @@ Public Class CExpensePositionData
     End Property
 
     Public Sub New(Optional ByVal id As Integer = 0)
-
+        _id = id
     End Sub
 
     ''' <summary>
