@@ -97,16 +97,27 @@ Public Class ModStatEmployeeAverages : Implements EvroLor.IStatisticModule
     ''' <summary>
     ''' Will be called when the user intends to export the module to Excel
     ''' </summary>
-    Public Sub ExportExcel()
-
-
+    Public Sub ExportExcel() Implements IStatisticModule.ExportExcel
+        Dim path As String = AskExportPath(Me, "xlsx", "Excel 97-2003 Dateien (*.xls)|*.xls|Excel ab 2005 Dateien (*.xlsx)|*.xlsx", 2)
+        If path Is Nothing Then
+            Return
+        End If
+        ' As in the ranking module only a lower-case ".xls" selects the older format.
+        If New IO.FileInfo(path).Extension = ".xls" Then
+            DataGridControl.ExportToXls(path)
+        Else
+            DataGridControl.ExportToXlsx(path)
+        End If
     End Sub
 
     ''' <summary>
     ''' Will be called when the user intends to export the module to PDF
     ''' </summary>
     Public Sub ExportPDF() Implements IStatisticModule.ExportPDF
-
+        Dim path As String = AskExportPath(Me, "pdf", "PDF Dateien (*.pdf)|*.pdf", 1)
+        If path IsNot Nothing Then
+            DataGridControl.ExportToPdf(path)
+        End If
     End Sub
 
 
@@ -142,8 +153,17 @@ Public Class ModStatEmployeeAverages : Implements EvroLor.IStatisticModule
     ''' </summary>
     ''' <param name="data">The newly calculated statistic states, stored in a generic class.</param>
     Public Sub TimespanChanged(ByVal data As System.Collections.Generic.List(Of EvroLor.CGenericReportData)) Implements IStatisticModule.TimespanChanged
-
-
+        dataTab.ClearGrid()
+        If data Is Nothing Then
+            Return
+        End If
+        ' The rows are CEmployeeDailyTurnoverReportData, one per employee and day, so an employee's
+        ' average daily turnover is the mean over that employee's rows.
+        For Each days In data.Cast(Of CEmployeeDailyTurnoverReportData).GroupBy(Function(d) d.employeeID)
+            dataTab.AddToList(New List(Of String) From {days.First().employeeName,
+                String.Format("{0:c2}", days.Average(Function(d) d.service)),
+                String.Format("{0:c2}", days.Average(Function(d) d.takehome))})
+        Next
     End Sub
 
     Public Sub Register(ByVal dockingControl As DevExpress.XtraEditors.PanelControl) Implements IStatisticModule.Register
@@ -173,6 +193,9 @@ Public Class ModStatEmployeeAverages : Implements EvroLor.IStatisticModule
     End Sub
 
     Public Function ExportPDFNoDialog() As String Implements EvroLor.IStatisticModule.ExportPDFNoDialog
-        Return ""
+        ' ExportDirectory creates the export folder.
+        Dim path As String = DefaultExportPath(Me, "pdf")
+        DataGridControl.ExportToPdf(path)
+        Return path
     End Function
 End Class

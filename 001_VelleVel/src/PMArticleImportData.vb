@@ -240,12 +240,12 @@ Public Class PMArticleImportData
     End Sub
 
     ''' <summary>
-    ''' The trailing backslash stops "C:\Img2" from counting as inside "C:\Img". Paths that cannot
+    ''' The trailing separator stops "C:\Img2" from counting as inside "C:\Img". Paths that cannot
     ''' be resolved return False.
     ''' </summary>
     Private Shared Function IsInsideFolder(baseFolder As String, candidate As String) As Boolean
         Try
-            Dim basePath As String = System.IO.Path.GetFullPath(baseFolder).TrimEnd("\"c) & "\"
+            Dim basePath As String = System.IO.Path.GetFullPath(baseFolder).TrimEnd(IO.Path.DirectorySeparatorChar) & IO.Path.DirectorySeparatorChar
             Dim fullPath As String = System.IO.Path.GetFullPath(candidate)
             Return fullPath.StartsWith(basePath, StringComparison.OrdinalIgnoreCase)
         Catch ex As Exception

@@ -40,6 +40,13 @@ Public Class PMImportArticles
                 MsgBox("Der Download der Artikeldaten konnte nicht durchgeführt werden Grund: " & vbCrLf & ftp.errMessage)
                 Return Nothing
             End If
+            If articlelist.EndsWith(".zip") Then
+                Using zip As ZipArchive = ZipFile.OpenRead(articleFilename)
+                    For Each entry As ZipArchiveEntry In zip.Entries
+                        If entry.Name <> "" Then entry.ExtractToFile(folderpath & entry.Name, True)
+                    Next
+                End Using
+            End If
 
 
             ftp.disconnect(False)

@@ -266,7 +266,7 @@ Public Class Plugin
     Private Function getImage(ByVal _name As String) As System.Drawing.Image
         Dim imagefile As String = My.Application.Info.DirectoryPath & "\PMData\" & _name
         If IO.File.Exists(imagefile) Then
-            Return System.Drawing.Image.FromFile(imagefile)
+            Return System.Drawing.Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(imagefile)))
         End If
         Return Nothing
     End Function
@@ -288,7 +288,7 @@ Public Class Plugin
     End Sub
 
     Function ImportArticleData(Optional ByVal filepath As String = "") As List(Of CArticleImportData) Implements IPluginInterface.ImportArticleData
-        Return PMImportArticles.ImportArticleData("")
+        Return PMImportArticles.ImportArticleData(filepath)
     End Function
 
     ''' <summary>

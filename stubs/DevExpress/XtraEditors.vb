@@ -384,6 +384,11 @@ Namespace DevExpress.XtraEditors
             Properties = New RepositoryItemSpinEdit(Me)
             Minimum = Decimal.MinValue
             Maximum = Decimal.MaxValue
+            ' Typing and clicks land on the inner text box and buttons; the editor reports them as its own.
+            For Each part As Control In Controls
+                AddHandler part.KeyUp, Sub(sender, e) OnKeyUp(e)
+                AddHandler part.MouseUp, Sub(sender, e) OnMouseUp(e)
+            Next
         End Sub
 
         ''' <summary>Reading it takes in what the user has typed so far.</summary>
@@ -398,8 +403,8 @@ Namespace DevExpress.XtraEditors
         End Property
 
         Private Sub ValueEdited(ByVal sender As Object, ByVal e As EventArgs) Handles Me.ValueChanged
-            ' The box shows the new value only after ValueChanged; handlers here read it as Text.
-            UpdateEditText()
+            ' The box shows a value set in code only after ValueChanged; handlers here read it as Text.
+            If Text <> Value.ToString("F" & DecimalPlaces) Then UpdateEditText()
             RaiseEvent EditValueChanged(Me, e)
         End Sub
     End Class

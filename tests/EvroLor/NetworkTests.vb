@@ -55,7 +55,15 @@ Public Class FtpServer : Inherits PythonServer
     End Sub
 End Class
 
-Public Class NetworkTests : Implements IClassFixture(Of FtpServer)
+''' <summary>
+''' The classes that need port 21 share one FtpServer, so they never clash.
+''' </summary>
+<CollectionDefinition("FtpServer")>
+Public Class FtpServerCollection : Implements ICollectionFixture(Of FtpServer)
+End Class
+
+<Collection("FtpServer")>
+Public Class NetworkTests
     Public Sub New(server As FtpServer)
     End Sub
 
