@@ -42,8 +42,9 @@ Public Class PMImportArticles
             End If
             If articlelist.EndsWith(".zip") Then
                 Using zip As ZipArchive = ZipFile.OpenRead(articleFilename)
+                    ' Written anew, not extracted with the entry's older time: the update check compares the text file's time.
                     For Each entry As ZipArchiveEntry In zip.Entries
-                        If entry.Name <> "" Then entry.ExtractToFile(folderpath & entry.Name, True)
+                        If entry.Name <> "" Then File.WriteAllBytes(folderpath & entry.Name, New BinaryReader(entry.Open()).ReadBytes(CInt(entry.Length)))
                     Next
                 End Using
             End If

@@ -21,13 +21,14 @@ Public Class DownloadTests : Implements IDisposable
     End Sub
 
     ''' <summary>
-    ''' The text file (article 1001, no photo), the classification and the zip (article 1002 with its photo), dated modified.
+    ''' The text file (article 1001, no photo), the classification and the zip (article 1002 with its photo, the text written a day before), dated modified.
     ''' </summary>
     Public Shared Sub Serve(folder As String, modified As Date)
         Dim content = Directory.CreateDirectory(Path.Combine(folder, "zip")).FullName
         File.WriteAllText(Path.Combine(folder, "PM_Artikel.txt"), Articles("1001", ""))
         File.WriteAllText(Path.Combine(folder, "articleclassification.txt"), "70" & vbTab & "Pflege" & vbLf & "70-10" & vbTab & "Shampoos" & vbLf)
         File.WriteAllText(Path.Combine(content, "PM_Artikel.txt"), Articles("1002", "photo.jpg"))
+        File.SetLastWriteTime(Path.Combine(content, "PM_Artikel.txt"), modified.AddDays(-1))
         File.WriteAllBytes(Path.Combine(content, "photo.jpg"), Photo)
         File.Delete(Path.Combine(folder, "PM_Artikel.zip"))
         Compression.ZipFile.CreateFromDirectory(content, Path.Combine(folder, "PM_Artikel.zip"))
@@ -84,7 +85,7 @@ End Class
 ''' <summary>
 ''' Outside the FtpServer collection, which runs before or after it, so this class can stop its own server.
 ''' </summary>
-Public Class DownloadWithoutServerTests
+Public Class DownloadTestsWithoutServer
     <Fact>
     Public Sub UpdateCheckIsNoneWhenTheServerDoesNotAnswer()
         Dim server As New FtpServer
