@@ -102,10 +102,12 @@ Public Class DlgPMColorFormula
     End Sub
 
     Private Sub RBarDelIng_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles RBarDelIng.ItemClick
-        ' Removes only the selected grid row; SetNoColorPart then clears the editors if that was
+        ' Removes the selected grid row and its part; SetNoColorPart then clears the editors if that was
         ' the last one.
         If colorTab.RowCount > 0 Then
+            Dim row As Integer = colorTab.GetSelectedRow()
             colorTab.RemoveSelected()
+            currentColorFormula.colors.RemoveAt(row)
         End If
 
         SetNoColorPart()
@@ -304,7 +306,7 @@ Public Class DlgPMColorFormula
                     colorTab.UpdateRow(row, line)
 
                     Dim act As Integer = colorTab.GetSelectedRow()
-                    If act > 0 Then
+                    If act >= 0 Then
                         SaveColorPart(currentColorFormula.colors.Item(act))
                     End If
                 End If

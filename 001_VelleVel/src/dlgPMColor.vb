@@ -117,7 +117,9 @@ Public Class DlgPMColor
 
     Private Sub RBarDelIng_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles RBarDelIng.ItemClick
         If colorTab.RowCount > 0 Then
+            Dim row As Integer = colorTab.GetSelectedRow()
             colorTab.RemoveSelected()
+            currentColorFormula.colors.RemoveAt(row)
         End If
         ' Clears and disables the editors only once the last row is gone.
         SetNoColorPart()

@@ -49,10 +49,13 @@ Public Class CMultiColumnSimpleGrid
     End Sub
 
     ''' <summary>
-    ''' Removes the selected row; the grid then focuses a neighbouring row.
+    ''' Takes the focus off the selected row, which raises FocusedRowChanged from that row, then removes
+    ''' it; the grid then focuses the row now in its place, or the last row.
     ''' </summary>
     Public Sub RemoveSelected()
-        view.DeleteSelectedRows()
+        Dim row As Integer = GetSelectedRow()
+        view.FocusedRowHandle = -1
+        view.DeleteRow(row)
     End Sub
 
     ''' <summary>

@@ -40,7 +40,7 @@ End Namespace
 
 Namespace DevExpress.LookAndFeel
     Public Class UserLookAndFeel
-        Public Property UseDefaultLookAndFeel As Boolean = True
+        Public Property UseDefaultLookAndFeel As Boolean
         Public Property UseWindowsXPTheme As Boolean
     End Class
 End Namespace

@@ -10,29 +10,20 @@ Namespace DevExpress.XtraBars
         Public Property Id As Integer
         Public Event ItemClick(ByVal sender As Object, ByVal e As ItemClickEventArgs)
 
-        Public Property Caption As String
-            Get
-                Return Text
-            End Get
+        Public WriteOnly Property Caption As String
             Set(ByVal value As String)
                 Text = value
             End Set
         End Property
 
-        Public Property Glyph As Image
-            Get
-                Return Image
-            End Get
+        Public WriteOnly Property Glyph As Image
             Set(ByVal value As Image)
                 Image = value
             End Set
         End Property
 
         ''' <summary>A big image, shown above the caption.</summary>
-        Public Property LargeGlyph As Image
-            Get
-                Return Image
-            End Get
+        Public WriteOnly Property LargeGlyph As Image
             Set(ByVal value As Image)
                 Image = value
                 TextImageRelation = TextImageRelation.ImageAboveText
@@ -135,7 +126,7 @@ Namespace DevExpress.XtraBars.Ribbon
     Public Class RibbonPageGroup
         Public Property Name As String
         Public Property Text As String
-        Public Property ShowCaptionButton As Boolean = True
+        Public Property ShowCaptionButton As Boolean
         Public Property Visible As Boolean = True
         Public ReadOnly Property ItemLinks As New RibbonPageGroupItemLinkCollection
     End Class

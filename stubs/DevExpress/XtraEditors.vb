@@ -30,11 +30,9 @@ Namespace DevExpress.XtraEditors.Controls
     ''' <summary>Raised before an editor takes a new value; the handler may change NewValue or cancel.</summary>
     Public Class ChangingEventArgs
         Inherits CancelEventArgs
-        Public ReadOnly Property OldValue As Object
         Public Property NewValue As Object
 
-        Public Sub New(ByVal oldValue As Object, ByVal newValue As Object)
-            Me.OldValue = oldValue
+        Public Sub New(ByVal newValue As Object)
             Me.NewValue = newValue
         End Sub
     End Class
@@ -95,10 +93,7 @@ Namespace DevExpress.XtraEditors.Repository
             Me.owner = owner
         End Sub
 
-        Public Property MaxValue As Decimal
-            Get
-                Return owner.Maximum
-            End Get
+        Public WriteOnly Property MaxValue As Decimal
             Set(ByVal value As Decimal)
                 owner.Maximum = value
             End Set
@@ -114,46 +109,31 @@ Namespace DevExpress.XtraEditors.Repository
             Me.owner = owner
         End Sub
 
-        Public Property Minimum As Integer
-            Get
-                Return owner.Minimum
-            End Get
+        Public WriteOnly Property Minimum As Integer
             Set(ByVal value As Integer)
                 owner.Minimum = value
             End Set
         End Property
 
-        Public Property Maximum As Integer
-            Get
-                Return owner.Maximum
-            End Get
+        Public WriteOnly Property Maximum As Integer
             Set(ByVal value As Integer)
                 owner.Maximum = value
             End Set
         End Property
 
-        Public Property SmallChange As Integer
-            Get
-                Return owner.SmallChange
-            End Get
+        Public WriteOnly Property SmallChange As Integer
             Set(ByVal value As Integer)
                 owner.SmallChange = value
             End Set
         End Property
 
-        Public Property LargeChange As Integer
-            Get
-                Return owner.LargeChange
-            End Get
+        Public WriteOnly Property LargeChange As Integer
             Set(ByVal value As Integer)
                 owner.LargeChange = value
             End Set
         End Property
 
-        Public Property TickFrequency As Integer
-            Get
-                Return owner.TickFrequency
-            End Get
+        Public WriteOnly Property TickFrequency As Integer
             Set(ByVal value As Integer)
                 owner.TickFrequency = value
             End Set
@@ -168,10 +148,7 @@ Namespace DevExpress.XtraEditors.Repository
             Me.owner = owner
         End Sub
 
-        Public Property Caption As String
-            Get
-                Return owner.Text
-            End Get
+        Public WriteOnly Property Caption As String
             Set(ByVal value As String)
                 owner.Text = value
             End Set
@@ -186,10 +163,7 @@ Namespace DevExpress.XtraEditors.Repository
             Me.owner = owner
         End Sub
 
-        Public Property MaxLength As Integer
-            Get
-                Return owner.MaxLength
-            End Get
+        Public WriteOnly Property MaxLength As Integer
             Set(ByVal value As Integer)
                 owner.MaxLength = value
             End Set
@@ -281,6 +255,7 @@ Namespace DevExpress.XtraEditors
     ''' <summary>Two panels side by side (Horizontal) or one above the other.</summary>
     Public Class SplitContainerControl
         Inherits SplitContainer
+        Implements ISupportInitialize
         Public Shadows ReadOnly Property Panel1 As New SplitGroupPanel With {.Dock = DockStyle.Fill}
         Public Shadows ReadOnly Property Panel2 As New SplitGroupPanel With {.Dock = DockStyle.Fill}
         Public Property ShowCaption As Boolean
@@ -289,21 +264,29 @@ Namespace DevExpress.XtraEditors
         Public Sub New()
             MyBase.Panel1.Controls.Add(Panel1)
             MyBase.Panel2.Controls.Add(Panel2)
+            ' The designer places the panels' controls before it sizes this control, so the panels lay
+            ' them out only from EndInit on, at their final size.
+            Panel1.SuspendLayout()
+            Panel2.SuspendLayout()
         End Sub
 
-        Public Property Horizontal As Boolean
-            Get
-                Return Orientation = Orientation.Vertical
-            End Get
+        Public Shadows Sub BeginInit() Implements ISupportInitialize.BeginInit
+            MyBase.BeginInit()
+        End Sub
+
+        Public Shadows Sub EndInit() Implements ISupportInitialize.EndInit
+            MyBase.EndInit()
+            Panel1.ResumeLayout(False)
+            Panel2.ResumeLayout(False)
+        End Sub
+
+        Public WriteOnly Property Horizontal As Boolean
             Set(ByVal value As Boolean)
                 Orientation = If(value, Orientation.Vertical, Orientation.Horizontal)
             End Set
         End Property
 
-        Public Property SplitterPosition As Integer
-            Get
-                Return SplitterDistance
-            End Get
+        Public WriteOnly Property SplitterPosition As Integer
             Set(ByVal value As Integer)
                 SplitterDistance = value
             End Set
@@ -332,6 +315,7 @@ Namespace DevExpress.XtraEditors
     ''' </summary>
     Public Class ComboBoxEdit
         Inherits ComboBox
+        Private shown As String = ""
         Private index As Integer = -1
         Private quiet As Boolean
         Public ReadOnly Property Properties As RepositoryItemComboBox
@@ -353,22 +337,41 @@ Namespace DevExpress.XtraEditors
             End Set
         End Property
 
+        ''' <summary>Mono's combo box does not report each text set in code, so this does.</summary>
+        Public Overrides Property Text As String
+            Get
+                Return MyBase.Text
+            End Get
+            Set(ByVal value As String)
+                MyBase.Text = value
+                TextEdited()
+            End Set
+        End Property
+
         Friend Sub ClearItems()
+            KeepText(AddressOf Items.Clear)
+        End Sub
+
+        ''' <summary>Changes the list or its selection, keeping the text and raising no event.</summary>
+        Private Sub KeepText(ByVal change As Action)
             Dim keep As String = Text
             quiet = True
-            Items.Clear()
+            change()
             Text = keep
             quiet = False
         End Sub
 
-        Private Sub TextEdited(ByVal sender As Object, ByVal e As EventArgs) Handles Me.TextChanged
-            If quiet Then Return
-            RaiseEvent EditValueChanged(Me, e)
+        Private Sub TextEdited() Handles Me.TextChanged, MyBase.SelectedIndexChanged
+            If quiet OrElse Text = shown Then Return
+            shown = Text
             Dim i As Integer = Items.IndexOf(Text)
+            ' A text from outside the list leaves no list entry selected, so picking any entry changes it.
+            If i < 0 AndAlso SelectedIndex >= 0 Then KeepText(Sub() SelectedIndex = -1)
+            RaiseEvent EditValueChanged(Me, EventArgs.Empty)
             If i <> index Then
                 index = i
-                RaiseEvent SelectedIndexChanged(Me, e)
-                RaiseEvent SelectedValueChanged(Me, e)
+                RaiseEvent SelectedIndexChanged(Me, EventArgs.Empty)
+                RaiseEvent SelectedValueChanged(Me, EventArgs.Empty)
             End If
         End Sub
     End Class
@@ -394,8 +397,8 @@ Namespace DevExpress.XtraEditors
         ''' <summary>Reading it takes in what the user has typed so far.</summary>
         Public Property EditValue As Object
             Get
-                ValidateEditText()
-                Return Value
+                Dim typed As Decimal
+                Return If(Decimal.TryParse(Text, typed), typed, Value)
             End Get
             Set(ByVal v As Object)
                 Value = Math.Min(Maximum, Math.Max(Minimum, CDec(v)))
@@ -436,7 +439,7 @@ Namespace DevExpress.XtraEditors
 
         Private Sub Moved(ByVal sender As Object, ByVal e As EventArgs) Handles Me.ValueChanged
             If Value = lastValue Then Return
-            Dim args As New ChangingEventArgs(lastValue, Value)
+            Dim args As New ChangingEventArgs(Value)
             RaiseEvent EditValueChanging(Me, args)
             If args.Cancel Then
                 Value = lastValue
@@ -540,12 +543,6 @@ Namespace DevExpress.XtraEditors
                 Return owner.Entries.Count
             End Get
         End Property
-
-        Default Public ReadOnly Property Item(ByVal index As Integer) As ImageListBoxItem
-            Get
-                Return CType(owner.Entries(index), ImageListBoxItem)
-            End Get
-        End Property
     End Class
 
     Public Class ImageListBoxControl
@@ -564,6 +561,7 @@ Namespace DevExpress.XtraEditors
 
         Friend Sub ShowAgain(ByVal item As ImageListBoxItem)
             RefreshItem(Entries.IndexOf(item))
+            Invalidate()
         End Sub
     End Class
 End Namespace

@@ -49,8 +49,8 @@ Namespace DevExpress.XtraGrid
             View?.Bind()
         End Sub
 
-        ''' <summary>A row the user clicks becomes the view's focused row.</summary>
-        Private Sub Clicked(ByVal sender As Object, ByVal e As EventArgs) Handles Me.CurrentCellChanged
+        ''' <summary>A row the user clicks or moves to with the keys becomes the view's focused row.</summary>
+        Private Sub Clicked(ByVal sender As Object, ByVal e As EventArgs) Handles Me.CellClick, Me.KeyUp
             If CurrentCell IsNot Nothing AndAlso View IsNot Nothing Then View.FocusedRowHandle = CurrentCell.RowIndex
         End Sub
 
@@ -91,19 +91,14 @@ Namespace DevExpress.XtraGrid.Columns
 
     Public Class OptionsColumn
         Private ReadOnly column As GridColumn
-        Private _allowSort As DefaultBoolean
 
         Friend Sub New(ByVal column As GridColumn)
             Me.column = column
         End Sub
 
         ''' <summary>False stops sorting by a click on the column's header.</summary>
-        Public Property AllowSort As DefaultBoolean
-            Get
-                Return _allowSort
-            End Get
+        Public WriteOnly Property AllowSort As DefaultBoolean
             Set(ByVal value As DefaultBoolean)
-                _allowSort = value
                 column.SortMode = If(value = DefaultBoolean.False, DataGridViewColumnSortMode.NotSortable, DataGridViewColumnSortMode.Automatic)
             End Set
         End Property
@@ -160,14 +155,14 @@ End Namespace
 Namespace DevExpress.XtraGrid.Views.Grid
     ''' <summary>Settings that change looks only.</summary>
     Public Class ViewOptions
-        Public Property Editable As Boolean = True
-        Public Property AllowFilter As Boolean = True
-        Public Property AllowFilterEditor As Boolean = True
-        Public Property EnableAppearanceFocusedCell As Boolean = True
-        Public Property EnableAppearanceFocusedRow As Boolean = True
-        Public Property ShowDetailButtons As Boolean = True
-        Public Property ShowGroupPanel As Boolean = True
-        Public Property ShowIndicator As Boolean = True
+        Public Property Editable As Boolean
+        Public Property AllowFilter As Boolean
+        Public Property AllowFilterEditor As Boolean
+        Public Property EnableAppearanceFocusedCell As Boolean
+        Public Property EnableAppearanceFocusedRow As Boolean
+        Public Property ShowDetailButtons As Boolean
+        Public Property ShowGroupPanel As Boolean
+        Public Property ShowIndicator As Boolean
     End Class
 
     Public Class GridViewAppearances
@@ -186,7 +181,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
     ''' <summary>
     ''' The rows of its grid's data source, in the data source's order: row handle n is item n, and -1
-    ''' stands for no row. After each change of the rows the focus stays on its row number, moved into
+    ''' stands for no row. After rows are added or removed the focus stays on its row number, moved into
     ''' the rows (the first row when there was none, -1 when the rows are gone); each move of the focus
     ''' raises FocusedRowChanged with the previous and the new row handle. The selected row follows the
     ''' focused row once FocusedRowChanged's handlers have run.
@@ -248,10 +243,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Field(fieldName).SetValue(rows(rowHandle), value)
         End Sub
 
-        Public Sub DeleteSelectedRows()
-            For Each rowHandle As Integer In GetSelectedRows()
-                rows.RemoveAt(rowHandle)
-            Next
+        Public Sub DeleteRow(ByVal rowHandle As Integer)
+            rows.RemoveAt(rowHandle)
         End Sub
 
         Private Function Field(ByVal fieldName As String) As PropertyDescriptor
@@ -277,6 +270,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         End Sub
 
         Private Sub RowsChanged(ByVal sender As Object, ByVal e As ListChangedEventArgs)
+            If e IsNot Nothing AndAlso e.ListChangedType = ListChangedType.ItemChanged Then Return
             FocusedRowHandle = If(RowCount = 0, -1, Math.Min(Math.Max(focused, 0), RowCount - 1))
         End Sub
 

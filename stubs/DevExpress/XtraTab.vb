@@ -1,4 +1,4 @@
-' Stand-in for DevExpress's tab control (DevExpress.XtraTab): a WinForms tab control that reports the page it leaves and the page it shows.
+' Stand-in for DevExpress's tab control (DevExpress.XtraTab): a WinForms tab control that reports the page it shows.
 Imports System.ComponentModel
 
 Namespace DevExpress.XtraTab
@@ -8,11 +8,9 @@ Namespace DevExpress.XtraTab
 
     Public Class TabPageChangedEventArgs
         Inherits EventArgs
-        Public ReadOnly Property PrevPage As XtraTabPage
         Public ReadOnly Property Page As XtraTabPage
 
-        Public Sub New(ByVal prevPage As XtraTabPage, ByVal page As XtraTabPage)
-            Me.PrevPage = prevPage
+        Public Sub New(ByVal page As XtraTabPage)
             Me.Page = page
         End Sub
     End Class
@@ -20,7 +18,6 @@ Namespace DevExpress.XtraTab
     Public Class XtraTabControl
         Inherits TabControl
         Implements ISupportInitialize
-        Private shown As XtraTabPage
         Public Event SelectedPageChanged(ByVal sender As Object, ByVal e As TabPageChangedEventArgs)
 
         Public Property SelectedTabPage As XtraTabPage
@@ -33,9 +30,7 @@ Namespace DevExpress.XtraTab
         End Property
 
         Private Sub PageShown(ByVal sender As Object, ByVal e As EventArgs) Handles Me.SelectedIndexChanged
-            Dim prev As XtraTabPage = shown
-            shown = SelectedTabPage
-            RaiseEvent SelectedPageChanged(Me, New TabPageChangedEventArgs(prev, shown))
+            RaiseEvent SelectedPageChanged(Me, New TabPageChangedEventArgs(SelectedTabPage))
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
