@@ -244,8 +244,9 @@ Public Class DlgColorBarSelector
                 edColor.Text = theColor
 
                 ' The first two series let the user pick the tone from the popup. Every other
-                ' series takes the color's first tone.
+                ' series takes the color's first tone. Until a tone is picked there is none.
                 If _theSeries = series(0) Or _theSeries = series(1) Then
+                    _theTone = ""
                     getColorToneFromPopup()
                 Else
                     If Not _color Is Nothing Then

@@ -128,6 +128,12 @@ Public Class DlgPMColorFormula
     End Sub
 
     Private Sub BarButtonItem1_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem1.ItemClick
+        Me.DialogResult = Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+
+    Private Sub BarButtonItem2_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem2.ItemClick
+        Me.DialogResult = Windows.Forms.DialogResult.Cancel
         Me.Close()
     End Sub
 
@@ -418,6 +424,8 @@ Public Class DlgPMColorFormula
             SplitContainer.Panel2.Enabled = False
             PanelColor.Enabled = False
             RibbonGroupEnable(RibGrpColorParts, False)
+            ' The removed formula must not be saved while the editors are reset.
+            updating = True
             edProcLiquidFlag.Checked = False
             edClrDevFlag.Checked = False
             edCreamDevFlag.Checked = False
@@ -425,6 +433,7 @@ Public Class DlgPMColorFormula
 
             colorTab.ClearGrid()
             SetNoColorPart()
+            updating = False
         Else
             ' edColors and receipe must stay in the same order so that the list index picks the
             ' matching formula.

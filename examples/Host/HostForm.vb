@@ -130,7 +130,9 @@ Public Class HostForm : Inherits Form
         If report Is Nothing Then Return
         report.DateFrom = fromPicker.Value.Date
         report.DateUntil = untilPicker.Value.Date
-        report.TimespanChanged(reportRows(report.DateFrom, report.DateUntil))
+        ' As the salon program does, a span without rows is handed on as Nothing.
+        Dim rows = reportRows(report.DateFrom, report.DateUntil)
+        report.TimespanChanged(If(rows.Count > 0, rows, Nothing))
     End Sub
 
     Private Function ReadRows(ByVal file As String) As IEnumerable(Of String())

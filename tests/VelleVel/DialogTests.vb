@@ -119,26 +119,60 @@ Public Class DialogTests
             s.cmdOK.PerformClick()
             Assert.Equal(DialogResult.Cancel, s.DialogResult)
         End Using
+        ' A new colour whose tone was not picked from the popup has no tone, not the last colour's.
+        Using s As New DlgColorBarSelector
+            s.Show()
+            s.XtraTabControl1.SelectedTabPage = s.TABPMShines
+            UserClick(s.PmShinesPalette, 182, 278)
+            UserClick(s.edToneMenu, 5, 5)
+            UserClick(s.PmShinesPalette, 282, 178)
+            s.cmdOK.PerformClick()
+            Assert.Equal(DialogResult.Cancel, s.DialogResult)
+        End Using
     End Sub
 
     <Fact>
     Public Sub RecipeEditorKeepsEachFormulasIngredients()
         Using d As New DlgPMColorFormula
-            Dim shown = Function() Enumerable.Range(0, d.ColorGridView.RowCount).Select(Function(r) CStr(d.ColorGridView.GetRowCellValue(r, "series")))
-            d.Show()
-            d.RBarNewFormula.PerformClick()
-            d.RBarNewIng.PerformClick()
-            Pick(d.edIngSeries, "Glanzfarbe")
-            d.RBarNewFormula.PerformClick()
-            d.RBarNewIng.PerformClick()
-            d.RBarNewIng.PerformClick()
-            Pick(d.edIngSeries, "Akzentfarbe")
-
-            d.edColors.SelectedIndex = 0
-            Assert.Equal({"Glanzfarbe"}, shown())
-            d.RBarDeleteFormula.PerformClick()
-            Assert.Equal({"Cremefarbe", "Akzentfarbe"}, shown())
-            Assert.Equal({"Cremefarbe", "Akzentfarbe"}, d.TheReceipe.formulas.Single().colors.Select(Function(c) c.series))
+            ' Abbruch itself closes the editor; closing it otherwise would also answer Cancel.
+            WhenShown(Of DlgPMColorFormula)(
+                Sub(e)
+                    e.BarButtonItem2.PerformClick()
+                    Assert.Equal(DialogResult.Cancel, e.DialogResult)
+                End Sub)
+            Assert.Equal(DialogResult.Cancel, d.ShowDialog())
+            Assert.Null(failure)
         End Using
+        Using d As New DlgPMColorFormula
+            WhenShown(Of DlgPMColorFormula)(AddressOf EditRecipe)
+            Dim result = d.ShowDialog()
+            Assert.Null(failure)
+            Assert.Equal(DialogResult.OK, result)
+            Assert.Empty(d.TheReceipe.formulas)
+        End Using
+    End Sub
+
+    ''' <summary>Two formulas with their ingredients, one deleted, then the last one, then Übernehmen.</summary>
+    Private Shared Sub EditRecipe(ByVal d As DlgPMColorFormula)
+        Dim shown = Function() Enumerable.Range(0, d.ColorGridView.RowCount).Select(Function(r) CStr(d.ColorGridView.GetRowCellValue(r, "series")))
+        d.RBarNewFormula.PerformClick()
+        d.RBarNewIng.PerformClick()
+        Pick(d.edIngSeries, "Glanzfarbe")
+        d.RBarNewFormula.PerformClick()
+        d.RBarNewIng.PerformClick()
+        d.RBarNewIng.PerformClick()
+        Pick(d.edIngSeries, "Akzentfarbe")
+
+        d.edColors.SelectedIndex = 0
+        Assert.Equal({"Glanzfarbe"}, shown())
+        d.RBarDeleteFormula.PerformClick()
+        Assert.Equal({"Cremefarbe", "Akzentfarbe"}, shown())
+        Assert.Equal({"Cremefarbe", "Akzentfarbe"}, d.TheReceipe.formulas.Single().colors.Select(Function(c) c.series))
+
+        ' Deleting the last formula clears and disables the editors and leaves the editor open.
+        d.edClrDevFlag.Checked = True
+        d.RBarDeleteFormula.PerformClick()
+        Assert.Equal({"", "False", "True"}, {d.edIngSeries.Text, d.PanelColorPart.Enabled.ToString(), d.Visible.ToString()})
+        d.BarButtonItem1.PerformClick()
     End Sub
 End Class
