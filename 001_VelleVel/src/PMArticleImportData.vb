@@ -17,8 +17,8 @@ Public Class PMArticleImportData
 
     ''' <summary>
     ''' Shared by all instances and filled from tab-separated "key&lt;TAB&gt;text" lines. The first
-    ''' occurrence of a key wins and later duplicates are ignored. Nothing here clears it, so each
-    ''' reload only adds keys.
+    ''' occurrence of a key wins and later duplicates are ignored. Initialize clears it, so each
+    ''' reload holds only the chosen file's keys.
     ''' </summary>
     Private Shared classiDict As Dictionary(Of String, String) = New Dictionary(Of String, String)
 
@@ -48,6 +48,7 @@ Public Class PMArticleImportData
         Else
             classilist = ReadTXT(fiDefault)
         End If
+        classiDict.Clear()
         InitClassification(classilist)
         classilist.Clear()
     End Sub
@@ -166,9 +167,8 @@ Public Class PMArticleImportData
                     value = value.ToString
                     value = Left(value, value.ToString.Length - 1)
                 End If
-                ' Val takes a period as the decimal point and stops at a comma, so "0,50" takes
-                ' the zero branch. CDec converts by the current culture.
-                If Val(value) > 0 Then
+                ' IsNumeric and CDec read the price by the current culture, so "0,50" is 0,50.
+                If IsNumeric(value) AndAlso CDec(value) > 0 Then
                     value = CDec(value)
                 Else
                     ' A zero or unparseable price marks the article as cabinet stock unless it is

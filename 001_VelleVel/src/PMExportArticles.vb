@@ -133,8 +133,8 @@ Public Class PMExportArticles
             art.Assign(aart)
 
             For Each col As String In colnames
-                ' Unlike exportLine, a column whose GetValue throws adds nothing here, not even a
-                ' delimiter.
+                ' As in exportLine, a column whose GetValue throws is written empty, so the later
+                ' columns keep their positions.
                 Try
 
                     val = art.GetValue(col)
@@ -150,7 +150,7 @@ Public Class PMExportArticles
                     End If
 
                 Catch ex As Exception
-
+                    line = line + IIf(isfirst, "", delimit)
                 End Try
             Next
             outf.WriteLine(line)

@@ -18,8 +18,6 @@ Public Class PMImportArticles
         Dim articleFilename As String = folderpath & articlelist
         Dim classificationFilename As String = folderpath & articlelist.Replace(".zip", ".txt")
 
-        If File.Exists(articleFilename) Then File.Delete(articleFilename)
-
         Dim user As String = "FTP_USER"
         Dim pw As String = "FTP_PASSWORD"
         Dim server As String = "ftp.distributor.example"
@@ -29,6 +27,7 @@ Public Class PMImportArticles
         ' If the connection fails, no message is shown and the import runs on whatever .txt file
         ' is already in Imports.
         If ftp.connect() Then
+            If File.Exists(articleFilename) Then File.Delete(articleFilename)
             If Not articlegroup = "" Then
                 If Not ftp.Download(articlegroup, "") Then
                     MsgBox("Der Download der Warengruppendaten konnte nicht durchgeführt werden Grund: " & vbCrLf & ftp.errMessage)

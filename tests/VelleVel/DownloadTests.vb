@@ -21,12 +21,12 @@ Public Class DownloadTests : Implements IDisposable
     End Sub
 
     ''' <summary>
-    ''' The text file (article 1001, no photo), the classification and the zip (article 1002 with its photo, the text written a day before), dated modified.
+    ''' The text file (article 1001, no photo), the classification (other texts than PMData's) and the zip (article 1002 with its photo, the text written a day before), dated modified.
     ''' </summary>
     Public Shared Sub Serve(folder As String, modified As Date)
         Dim content = Directory.CreateDirectory(Path.Combine(folder, "zip")).FullName
         File.WriteAllText(Path.Combine(folder, "PM_Artikel.txt"), Articles("1001", ""))
-        File.WriteAllText(Path.Combine(folder, "articleclassification.txt"), "70" & vbTab & "Pflege" & vbLf & "70-10" & vbTab & "Shampoos" & vbLf)
+        File.WriteAllText(Path.Combine(folder, "articleclassification.txt"), "20" & vbTab & "Pflege" & vbLf & "20-10" & vbTab & "Shampoos" & vbLf)
         File.WriteAllText(Path.Combine(content, "PM_Artikel.txt"), Articles("1002", "photo.jpg"))
         File.SetLastWriteTime(Path.Combine(content, "PM_Artikel.txt"), modified.AddDays(-1))
         File.WriteAllBytes(Path.Combine(content, "photo.jpg"), Photo)
@@ -39,11 +39,14 @@ Public Class DownloadTests : Implements IDisposable
 
     Private Shared Function Articles(orderNo As String, foto As String) As String
         Return String.Join(vbTab, "Artikel", "Bezeichnung", "EAN", "UVP", "Klassifikationspfad", "Klassifikation", "Foto") & vbLf &
-            String.Join(vbTab, orderNo, "Shampoo 250ml", "4000000000017", "12,50", "70-10", "Shampoos", foto) & vbLf
+            String.Join(vbTab, orderNo, "Shampoo 250ml", "4000000000017", "12,50", "20-10", "Shampoos", foto) & vbLf
     End Function
 
     <Fact>
     Public Sub DownloadTextWithClassification()
+        ' An import before the download has read PMData's classification; the downloaded one replaces it.
+        File.WriteAllText(localText, Articles("0815", ""))
+        Assert.Equal("Haarpflege Shampoo", plugin.ImportArticleData(localText).Single().groupname)
         Dim article = Assert.Single(plugin.DownloadArticleData(EDownloadSpecifier.onlytxt))
         Assert.Equal({"1001", "Shampoo", "250ml", "Pflege Shampoos", ""}, {article.orderNo, article.name, article.entity, article.groupname, article.photo})
         Assert.Equal(12.5D, article.price)
@@ -92,5 +95,18 @@ Public Class DownloadTestsWithoutServer
         DownloadTests.Serve(server.Folder, New Date(2100, 1, 1))
         server.Dispose()
         Assert.Equal(EDownloadSpecifier.none, New VelleVel.Plugin().ArticleDataDownloadModified())
+    End Sub
+
+    <Fact>
+    Public Sub DownloadWithoutServerImportsTheLocalText()
+        Dim defaultPath As String = CApplicationPaths.CommonAppDataPath
+        CApplicationPaths.CommonAppDataPath = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString(), "Imports")).Parent.FullName
+        Try
+            File.WriteAllText(Path.Combine(CApplicationPaths.CommonAppDataPath, "Imports", "PM_Artikel.txt"), "Artikel" & vbTab & "Bezeichnung" & vbLf & "0815" & vbTab & "Shampoo 250ml" & vbLf)
+            Assert.Equal("0815", New VelleVel.Plugin().DownloadArticleData(EDownloadSpecifier.onlytxt).Single().orderNo)
+        Finally
+            Directory.Delete(CApplicationPaths.CommonAppDataPath, True)
+            CApplicationPaths.CommonAppDataPath = defaultPath
+        End Try
     End Sub
 End Class

@@ -70,13 +70,14 @@ Public Class ArticleTests : Implements IDisposable
             "Artikel" & vbTab & "Bezeichnung" & vbTab & "EAN" & vbTab & "UVP" & vbTab & "Klassifikationspfad" & vbTab & "Klassifikation" & vbTab & "Foto",
             "1001" & vbTab & "Shampoo Repair 250ml" & vbTab & "4000000000011" & vbTab & "12,50€" & vbTab & "20-10" & vbTab & "x" & vbTab & "shampoo.jpg",
             "1002" & vbTab & "Cremefarbe sample 60ml" & vbTab & "4000000000028" & vbTab & "0" & vbTab & "10-10" & vbTab & "x" & vbTab,
-            "1003" & vbTab & "Farbschale" & vbTab & "4000000000035" & vbTab & "0" & vbTab & "40-10" & vbTab & "x" & vbTab & "..\shampoo.jpg"})
+            "1003" & vbTab & "Farbschale" & vbTab & "4000000000035" & vbTab & "0" & vbTab & "40-10" & vbTab & "x" & vbTab & "..\shampoo.jpg",
+            "1004" & vbTab & "Spitzenfluid 5ml" & vbTab & "4000000000042" & vbTab & "0,50" & vbTab & "20-30" & vbTab & "x" & vbTab})
         Dim progress As New List(Of String)
         plugin.ConnectProgressBar(Sub(m) progress.Add("init " & m), Sub() progress.Add("hide"), Sub(v) progress.Add("set " & v), Nothing, Sub(t) progress.Add(t))
 
         Dim articles = plugin.ImportArticleData(file)
 
-        Assert.Equal(3, articles.Count)
+        Assert.Equal(4, articles.Count)
         Dim shampoo = articles(0)
         Assert.Equal({"1001", "Shampoo Repair", "250ml", "4000000000011"}, {shampoo.orderNo, shampoo.name, shampoo.entity, shampoo.ean})
         Assert.Equal(12.5D, shampoo.price)
@@ -89,21 +90,26 @@ Public Class ArticleTests : Implements IDisposable
         Assert.Equal(PMArticleImportData.EArticleType.cabinet, CType(articles(2).articletype, PMArticleImportData.EArticleType))
         Assert.Equal("Stck", articles(2).entity)
         Assert.Equal("", articles(2).photo)
-        Assert.Equal({"init 4", "Lese Artikel", "set 1", "set 2", "set 3", "set 4", "", "hide"}, progress)
+        Assert.Equal(0.5D, articles(3).price)
+        Assert.Equal(PMArticleImportData.EArticleType.sale, CType(articles(3).articletype, PMArticleImportData.EArticleType))
+        Assert.Equal({"init 5", "Lese Artikel", "set 1", "set 2", "set 3", "set 4", "set 5", "", "hide"}, progress)
     End Sub
 
     <Fact>
     Public Sub ExportWritesHeaderAndOneLineEach()
         Dim art As New CArticleImportData With {.orderNo = "1001", .name = "Shampoo Repair", .entity = "250ml", .bnc = "4711",
             .ean = "4000000000011", .pricePurchase = 6, .price = 12.5D, .classification = "20-10", .photo = "shampoo.jpg"}
+        ' A sample has no classification path; its Klassifikation column is written empty.
+        Dim sample As New CArticleImportData With {.orderNo = "1002", .name = "Cremefarbe sample", .entity = "60ml", .price = 0, .classification = "", .photo = "muster.jpg"}
         Dim file As String = dataPath & "/export.txt"
         IO.Directory.CreateDirectory(dataPath)
 
-        plugin.ExportArticleData(file, New List(Of CArticleImportData) From {art})
+        plugin.ExportArticleData(file, New List(Of CArticleImportData) From {art, sample})
 
         Dim lines = IO.File.ReadAllLines(file, Text.Encoding.Unicode)
-        Assert.Equal(2, lines.Length)
+        Assert.Equal(3, lines.Length)
         Assert.Equal(String.Join(vbTab, "Artikel", "Bezeichnung", "Barcode", "EAN", "VK", "Währung", "UVP", "Währung", "Klassifikationspfad", "Klassifikation", "Foto"), lines(0))
         Assert.Equal(String.Join(vbTab, "1001", "Shampoo Repair 250ml", "4711", "4000000000011", "6", "€", "12,5", "€", "20-10", "Shampoo", "shampoo.jpg"), lines(1))
+        Assert.Equal(String.Join(vbTab, "1002", "Cremefarbe sample 60ml", "", "", "0", "€", "0", "€", "", "", "muster.jpg"), lines(2))
     End Sub
 End Class
