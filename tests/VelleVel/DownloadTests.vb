@@ -7,16 +7,14 @@ Imports Xunit
 ''' hosts line points at the FtpServer on port 21. CommonAppDataPath is a temporary folder meanwhile.
 ''' </summary>
 <Collection("FtpServer")>
-Public Class DownloadTests : Implements IDisposable
-    Private ReadOnly defaultPath As String = CApplicationPaths.CommonAppDataPath
+Public Class DownloadTests : Inherits TemporaryDataPath
     Private ReadOnly served As String, localText As String
     Private ReadOnly plugin As New VelleVel.Plugin
     Private Shared ReadOnly Photo As Byte() = {255, 216, 255, 217}
 
     Public Sub New(server As FtpServer)
         served = server.Folder
-        CApplicationPaths.CommonAppDataPath = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString())).FullName
-        localText = Path.Combine(Directory.CreateDirectory(Path.Combine(CApplicationPaths.CommonAppDataPath, "Imports")).FullName, "PM_Artikel.txt")
+        localText = Path.Combine(Directory.CreateDirectory(Path.Combine(dataPath, "Imports")).FullName, "PM_Artikel.txt")
         Serve(served, Date.Now.AddMinutes(-1))
     End Sub
 
@@ -78,17 +76,12 @@ Public Class DownloadTests : Implements IDisposable
         File.SetLastWriteTime(Path.Combine(served, "PM_Artikel.zip"), New Date(zipYear, 1, 1))
         Assert.Equal(expected, plugin.ArticleDataDownloadModified())
     End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Directory.Delete(CApplicationPaths.CommonAppDataPath, True)
-        CApplicationPaths.CommonAppDataPath = defaultPath
-    End Sub
 End Class
 
 ''' <summary>
 ''' Outside the FtpServer collection, which runs before or after it, so this class can stop its own server.
 ''' </summary>
-Public Class DownloadTestsWithoutServer
+Public Class DownloadTestsWithoutServer : Inherits TemporaryDataPath
     <Fact>
     Public Sub UpdateCheckIsNoneWhenTheServerDoesNotAnswer()
         Dim server As New FtpServer
@@ -99,14 +92,7 @@ Public Class DownloadTestsWithoutServer
 
     <Fact>
     Public Sub DownloadWithoutServerImportsTheLocalText()
-        Dim defaultPath As String = CApplicationPaths.CommonAppDataPath
-        CApplicationPaths.CommonAppDataPath = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString(), "Imports")).Parent.FullName
-        Try
-            File.WriteAllText(Path.Combine(CApplicationPaths.CommonAppDataPath, "Imports", "PM_Artikel.txt"), "Artikel" & vbTab & "Bezeichnung" & vbLf & "0815" & vbTab & "Shampoo 250ml" & vbLf)
-            Assert.Equal("0815", New VelleVel.Plugin().DownloadArticleData(EDownloadSpecifier.onlytxt).Single().orderNo)
-        Finally
-            Directory.Delete(CApplicationPaths.CommonAppDataPath, True)
-            CApplicationPaths.CommonAppDataPath = defaultPath
-        End Try
+        File.WriteAllText(Path.Combine(Directory.CreateDirectory(Path.Combine(dataPath, "Imports")).FullName, "PM_Artikel.txt"), "Artikel" & vbTab & "Bezeichnung" & vbLf & "0815" & vbTab & "Shampoo 250ml" & vbLf)
+        Assert.Equal("0815", New VelleVel.Plugin().DownloadArticleData(EDownloadSpecifier.onlytxt).Single().orderNo)
     End Sub
 End Class

@@ -47,19 +47,8 @@ End Class
 ''' <summary>
 ''' Import and export through the plug-in, in a data folder of their own.
 ''' </summary>
-Public Class ArticleTests : Implements IDisposable
+Public Class ArticleTests : Inherits TemporaryDataPath
     Private ReadOnly plugin As IPluginInterface = New Plugin
-    Private ReadOnly defaultDataPath As String = CApplicationPaths.CommonAppDataPath
-    Private ReadOnly dataPath As String = IO.Path.Combine(IO.Path.GetTempPath(), "articletests")
-
-    Public Sub New()
-        CApplicationPaths.CommonAppDataPath = dataPath
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        CApplicationPaths.CommonAppDataPath = defaultDataPath
-        IO.Directory.Delete(dataPath, True)
-    End Sub
 
     <Fact>
     Public Sub ImportMapsEachRow()
@@ -102,7 +91,6 @@ Public Class ArticleTests : Implements IDisposable
         ' A sample has no classification path; its Klassifikation column is written empty.
         Dim sample As New CArticleImportData With {.orderNo = "1002", .name = "Cremefarbe sample", .entity = "60ml", .price = 0, .classification = "", .photo = "muster.jpg"}
         Dim file As String = dataPath & "/export.txt"
-        IO.Directory.CreateDirectory(dataPath)
 
         plugin.ExportArticleData(file, New List(Of CArticleImportData) From {art, sample})
 
