@@ -455,7 +455,7 @@ Public Class DlgColorBarSelector
             ' the color list stays empty.
             If colors.Count > 0 Then
                 For Each _item As String In colors
-                    If edColor.Properties.Items.IndexOf(_item) <= 0 Then
+                    If edColor.Properties.Items.IndexOf(_item) < 0 Then
                         comboItems.Add(_item)
                     End If
                 Next
@@ -516,13 +516,13 @@ Public Class DlgColorBarSelector
             edToneMenu.Size = s
 
             Dim p As Drawing.Point = mpos
-            ' When there is room, the popup is centred horizontally on the click point.
+            ' When there is room, the popup is centred horizontally on the click point; it does not
+            ' run past the chart's right edge.
             If p.X > edToneMenu.Width / 2 Then
                 p.X = p.X - edToneMenu.Width / 2
-            Else
-                If p.X - edToneMenu.Width / 2 > theColorPalette.Width Then
-                    p.X = theColorPalette.Width - edToneMenu.Width
-                End If
+            End If
+            If p.X + edToneMenu.Width > theColorPalette.Width Then
+                p.X = theColorPalette.Width - edToneMenu.Width
             End If
             edToneMenu.Location = p
             edToneMenu.Visible = True

@@ -84,7 +84,9 @@ Public Class DlgPMColorFormula
 
 
         Catch ex As Exception
-
+            ' Without the grid and the cleared updating flag the editor would save nothing.
+            MsgBox("Der Dialog konnte nicht geöffnet werden. Ursache: " & ex.Message)
+            Me.Close()
         End Try
     End Sub
 
@@ -287,17 +289,18 @@ Public Class DlgPMColorFormula
             colorTab.AddToList(line)
             ' The grid row index is used as an index into currentColorFormula.colors, so both must
             ' keep the same order. When called from RBarNewIng_ItemClick, this runs before the new
-            ' part is added to colors.
+            ' part is added to colors; the selected row and its part keep the editor values, and
+            ' while a formula loads nothing is saved.
             If currentColorFormula.colors.Count > 0 Then
-                SaveColorPart(currentColorFormula.colors.Item(colorTab.GetSelectedRow()))
+                saveCurrentIngredientToList()
             End If
         End If
 
     End Sub
 
     ''' <summary>
-    ''' row is a grid row handle, and negative handles are skipped. The grid row is rewritten from
-    ''' the editors, while the model part updated is the one at the selected row.
+    ''' row is a grid row handle, and negative handles are skipped. The grid row and its model part
+    ''' are rewritten from the editors.
     ''' </summary>
     Private Sub saveIngredientToList(ByVal row As Integer)
         If Not updating Then
@@ -311,7 +314,7 @@ Public Class DlgPMColorFormula
                 If row >= 0 Then
                     colorTab.UpdateRow(row, line)
 
-                    Dim act As Integer = colorTab.GetSelectedRow()
+                    Dim act As Integer = row
                     If act >= 0 Then
                         SaveColorPart(currentColorFormula.colors.Item(act))
                     End If

@@ -112,8 +112,8 @@ Public Class PMArticleImportData
             Case "klassifikationspfad", "classification"
                 Return classification
             Case "klassifikation"
-                ' Throws KeyNotFoundException when the classification path is not in the table.
-                Return classiDict(classification)
+                ' Nothing when the classification path is not in the table.
+                Return If(classiDict.ContainsKey(classification), classiDict(classification), Nothing)
             Case Else
                 Return Nothing
 
@@ -294,7 +294,7 @@ Public Class PMArticleImportData
         ' "Shampoo 250ml" gives the name "Shampoo".
         If classis.Contains("ml") OrElse (Right(classis, 1) = "g" AndAlso Val(classis) > 0) OrElse classis.Contains("Gallone") Then
 
-            name = pmname.Substring(0, pmname.Length - classis.Length - 1)
+            name = pmname.Substring(0, Math.Max(0, pmname.Length - classis.Length - 1))
         Else
             name = pmname
         End If

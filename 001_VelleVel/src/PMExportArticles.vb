@@ -86,6 +86,7 @@ Public Class PMExportArticles
                 ' When GetValue fails, an empty field is written so the later columns keep their
                 ' positions.
                 line = line + IIf(isfirst, "", ";")
+                isfirst = False
             End Try
         Next
         wr.WriteLine(line)
@@ -151,6 +152,7 @@ Public Class PMExportArticles
 
                 Catch ex As Exception
                     line = line + IIf(isfirst, "", delimit)
+                    isfirst = False
                 End Try
             Next
             outf.WriteLine(line)

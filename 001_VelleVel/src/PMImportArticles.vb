@@ -31,12 +31,14 @@ Public Class PMImportArticles
             If Not articlegroup = "" Then
                 If Not ftp.Download(articlegroup, "") Then
                     MsgBox("Der Download der Warengruppendaten konnte nicht durchgeführt werden Grund: " & vbCrLf & ftp.errMessage)
+                    ftp.disconnect(False)
                     Return Nothing
                 End If
             End If
 
             If Not ftp.Download(articlelist, "") Then
                 MsgBox("Der Download der Artikeldaten konnte nicht durchgeführt werden Grund: " & vbCrLf & ftp.errMessage)
+                ftp.disconnect(False)
                 Return Nothing
             End If
             If articlelist.EndsWith(".zip") Then
@@ -133,12 +135,12 @@ Public Class PMImportArticles
                 ' Must run before rows are mapped, because SetGroupname reads the classification
                 ' table.
                 PMArticleImportData.Initialize()
-                ' A tab in the header selects tab for the data rows. Otherwise rows are split on
-                ' ";".
+                ' A tab in the header selects tab for the header and the data rows. Otherwise both
+                ' are split on ";".
                 If importlist(0).Contains(separator) Then
                     article_spliter = separator
                 End If
-                strArray2 = Split(importlist(0), separator)
+                strArray2 = Split(importlist(0), article_spliter)
                 progress = CGlobalProgress.Progress
                 progress.InitProgressBar(importlist.Count)
                 progress.SetComment("Lese Artikel")

@@ -78,9 +78,8 @@ Public Class Plugin
             Return True
         Catch ex As Exception
             _hasError = True
-            ' The exception message is used as the format string, so a {0} in it is replaced by
-            ' the plug-in name.
-            _errMessage = String.Format(ex.Message, Me.PluginName)
+            ' A {0} in the exception message is replaced by the plug-in name.
+            _errMessage = ex.Message.Replace("{0}", Me.PluginName)
             Return False
         End Try
 
@@ -222,7 +221,7 @@ Public Class Plugin
             Case "ReportEmployeeRanking"
                 Return "Mitarbeiter-Ranking Report"
             Case Else
-                Return False
+                Return Nothing
         End Select
 
     End Function

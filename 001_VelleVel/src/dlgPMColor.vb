@@ -87,12 +87,12 @@ Public Class DlgPMColor
             '  Activate column sorting
             colorTab.AllowSortAllColumns(DevExpress.Utils.DefaultBoolean.False)
 
-            ' If any step above throws, this line is skipped and updating stays True, so editor
-            ' changes are never written back.
+            ' If any step above throws, this line is skipped: the dialog shows why and closes.
             updating = False
 
         Catch ex As Exception
-
+            MsgBox("Der Dialog konnte nicht geöffnet werden. Ursache: " & ex.Message)
+            Me.Close()
         End Try
     End Sub
 
@@ -289,9 +289,9 @@ Public Class DlgPMColor
             colorTab.AddToList(content)
 
             If currentColorFormula.colors.Count > 0 Then
-                ' Writes the editor values into the part at the selected row, which is not the row
+                ' Saves the editor values into the selected row and its part, not into the row
                 ' added just above.
-                SaveColorPart(currentColorFormula.colors(colorTab.GetSelectedRow()))
+                saveCurrentIngredientToList()
             End If
 
         End If
@@ -322,7 +322,8 @@ Public Class DlgPMColor
 
         colorTab.UpdateRow(row, content)
 
-        Dim i As Integer = colorTab.GetSelectedRow()
+        ' The part of the row just written, which is not the selected row when the focus moves on.
+        Dim i As Integer = row
 
         If i >= 0 Then
             SaveColorPart(currentColorFormula.colors(i))

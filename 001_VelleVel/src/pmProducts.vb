@@ -89,11 +89,12 @@ Public Class pmProducts
     Private Shared Sub Analyse(prodlist As List(Of String))
         Dim splitter As String = vbTab
         Try
-            ' A row with fewer than five fields, or a non-numeric field 3, ends the loop. Rows
-            ' read before it stay loaded.
+            ' A row with fewer than five fields, such as a blank line, is skipped. A non-numeric
+            ' field 3 ends the loop; rows read before it stay loaded.
             For Each s As String In prodlist
 
                 Dim subs() As String = s.Split(splitter)
+                If subs.Length < 5 Then Continue For
                 Dim series As CPMSeries
                 ' Series are matched by name in field 0. The id from field 3 is taken only from
                 ' the first row of that series.

@@ -70,8 +70,8 @@ Public Class CMultiColumnSimpleGrid
     End Function
 
     ''' <summary>
-    ''' The selected row, or -1 when there is none. While FocusedRowChanged is handled this is still the
-    ''' row that lost the focus.
+    ''' The selected row, or -1 when there is none. While FocusedRowChanged is handled this is already the
+    ''' newly focused row.
     ''' </summary>
     Public Function GetSelectedRow() As Integer
         Dim rows As Integer() = view.GetSelectedRows()

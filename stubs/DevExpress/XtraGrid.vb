@@ -183,13 +183,12 @@ Namespace DevExpress.XtraGrid.Views.Grid
     ''' The rows of its grid's data source, in the data source's order: row handle n is item n, and -1
     ''' stands for no row. After rows are added or removed the focus stays on its row number, moved into
     ''' the rows (the first row when there was none, -1 when the rows are gone); each move of the focus
-    ''' raises FocusedRowChanged with the previous and the new row handle. The selected row follows the
-    ''' focused row once FocusedRowChanged's handlers have run.
+    ''' raises FocusedRowChanged with the previous and the new row handle. The selected row is the
+    ''' focused row.
     ''' </summary>
     Public Class GridView
         Inherits BaseView
         Private focused As Integer = -1
-        Private selected As Integer = -1
         Private rows As IBindingList
         Public Property GridControl As GridControl
         Public ReadOnly Property Columns As GridColumnCollection
@@ -223,12 +222,11 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 focused = value
                 If value >= 0 AndAlso value < GridControl.Rows.Count Then GridControl.CurrentCell = GridControl.Rows(value).Cells(0)
                 RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(prev, value))
-                selected = focused
             End Set
         End Property
 
         Public Function GetSelectedRows() As Integer()
-            Return If(selected < 0 OrElse selected >= RowCount, New Integer() {}, New Integer() {selected})
+            Return If(focused < 0 OrElse focused >= RowCount, New Integer() {}, New Integer() {focused})
         End Function
 
         ''' <summary>Nothing for a row handle that stands for no row.</summary>

@@ -65,6 +65,8 @@ Public Class DialogTests
                 Pick(d.edIngTone, "8/2 Hellblond Kupfer")
                 d.edIngAmountVal.Value = 15
                 Pick(d.edIngAmountEntity, "ml")
+                ' Back to the first row: the second row's editors go into the second part only.
+                d.ColorGridView.FocusedRowHandle = 0
                 d.edClrDevFlag.Checked = True
                 Pick(d.edClrDevVol, "20 Vol")
                 d.edClrDevBar.Value = 60
@@ -162,6 +164,7 @@ Public Class DialogTests
         d.RBarNewIng.PerformClick()
         d.RBarNewIng.PerformClick()
         Pick(d.edIngSeries, "Akzentfarbe")
+        d.ColorGridView.FocusedRowHandle = 0
 
         d.edColors.SelectedIndex = 0
         Assert.Equal({"Glanzfarbe"}, shown())

@@ -82,6 +82,12 @@ Public Class ArticleTests : Inherits TemporaryDataPath
         Assert.Equal(0.5D, articles(3).price)
         Assert.Equal(PMArticleImportData.EArticleType.sale, CType(articles(3).articletype, PMArticleImportData.EArticleType))
         Assert.Equal({"init 5", "Lese Artikel", "set 1", "set 2", "set 3", "set 4", "set 5", "", "hide"}, progress)
+
+        ' A header without a tab is split on ";" like its rows.
+        IO.File.WriteAllLines(file, {"Artikel;Bezeichnung;UVP", "2001;Haarspray 300ml;8,90"})
+        Dim spray = plugin.ImportArticleData(file).Single()
+        Assert.Equal({"2001", "Haarspray"}, {spray.orderNo, spray.name})
+        Assert.Equal(8.9D, spray.price)
     End Sub
 
     <Fact>
