@@ -93,8 +93,8 @@ Public Class CArticleImportData
                     price = 0
                 End If
             Case "mwst_satz", "vat"
-                ' CInt rounds to a whole percentage, so 19.6 is stored as 20.
-                vat = CInt(value)
+                ' CDec keeps a fractional rate, so 19.6 is stored as 19.6.
+                vat = CDec(value)
             Case "einheit", "entity"
                 ' An empty unit falls back to "Stck". Other values lose leading and trailing
                 ' spaces.

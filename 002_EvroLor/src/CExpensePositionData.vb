@@ -37,10 +37,10 @@ Public Class CExpensePositionData
     Public Overridable Sub SetValue(ByVal fieldName As String, ByVal _value As Object)
         Select Case fieldName
             Case "expenseId" : Me.expenseId = _value
-            Case "description " : Me.description = _value
+            Case "description" : Me.description = _value
             Case "value" : Me.value = _value
             Case "vat" : Me.vat = _value
-            Case "contraAccount " : Me.contraAccount = _value
+            Case "contraAccount" : Me.contraAccount = _value
         End Select
     End Sub
 
@@ -51,10 +51,10 @@ Public Class CExpensePositionData
         Select Case fieldName
             Case "id" : Return id
             Case "expenseId" : Return expenseId
-            Case "description " : Return description
+            Case "description" : Return description
             Case "value" : Return value
             Case "vat" : Return vat
-            Case "contraAccount " : Return contraAccount
+            Case "contraAccount" : Return contraAccount
         End Select
         Return Nothing
     End Function

@@ -71,7 +71,7 @@ Public Class CFtpAsync : Inherits CFtp
             End If
         Catch ex As Exception
             Download = False
-            errMessage = "Not connected"
+            errMessage = ex.Message
         End Try
     End Function
 

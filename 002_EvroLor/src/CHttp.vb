@@ -20,7 +20,7 @@ Public Class CHttp
     Public Function Download(ByVal url As String, ByVal filename As String, ByVal destination As String) As Boolean
         Dim success As Boolean = False
         Try
-            success = h.Download(String.Format("{0}\{1}", url, filename), String.Format("{0}\{1}", destination, filename))
+            success = h.Download(String.Format("{0}/{1}", url, filename), String.Format("{0}\{1}", destination, filename))
         Catch ex As Exception
 
         End Try
@@ -32,7 +32,7 @@ Public Class CHttp
     ''' rather than a null reference.
     ''' </summary>
     Public Function ModificationDate(ByVal url As String, ByVal filename As String) As Date
-        Dim response As Chilkat.HttpResponse = h.GetHead(String.Format("{0}\{1}", url, filename))
+        Dim response As Chilkat.HttpResponse = h.GetHead(String.Format("{0}/{1}", url, filename))
         If response Is Nothing Then
             Return Nothing
         Else

@@ -86,13 +86,13 @@ Public Class CIncomeData
             Case "ec", "ByCashCard" : ByCashCard = value
             Case "Storno" : Storno = value
             Case "gegeben", "Given" : Given = value
-            Case "kundentyp", "Customerstate" : CustomerState = value
+            Case "kundentyp", "CustomerState" : CustomerState = value
             Case "service_vol", "ServiceVolume" : ServiceVolume = value
             Case "takehome_vol", "TakeHomeVolume" : TakeHomeVolume = value
             Case "service_cnt", "ServiceCount" : ServiceCount = value
             Case "takehome_cnt", "TakeHomeCount" : TakeHomeCount = value
             Case "bonus_credits", "BonusCredits" : BonusCredits = value
-            Case "byBankTransferOrDebit ", "ByBankTransferOrDebit" : ByBankTransferOrDebit = value
+            Case "byBankTransferOrDebit", "ByBankTransferOrDebit" : ByBankTransferOrDebit = value
             Case "iban", "Iban" : Iban = value
         End Select
     End Sub
@@ -124,13 +124,13 @@ Public Class CIncomeData
             Case "ec", "ByCashCard" : Return ByCashCard
             Case "Storno" : Return Storno
             Case "gegeben", "Given" : Return Given
-            Case "kundentyp", "Customerstate" : Return CustomerState
+            Case "kundentyp", "CustomerState" : Return CustomerState
             Case "service_vol", "ServiceVolume" : Return ServiceVolume
             Case "takehome_vol", "TakeHomeVolume" : Return TakeHomeVolume
             Case "service_cnt", "ServiceCount" : Return ServiceCount
             Case "takehome_cnt", "TakeHomeCount" : Return TakeHomeCount
             Case "bonus_credits", "BonusCredits" : Return BonusCredits
-            Case "byBankTransferOrDebit ", "ByBankTransferOrDebit" : Return ByBankTransferOrDebit
+            Case "byBankTransferOrDebit", "ByBankTransferOrDebit" : Return ByBankTransferOrDebit
             Case "iban", "Iban" : Return Iban
         End Select
         Return Nothing

@@ -52,6 +52,7 @@ Public Class CIncomePositionData
         ' After a reset the item counts as a service, not as an unset kind.
         productKind = EProductKind.service
         productGroup = ""
+        productGroupID = 0
     End Sub
 
     ''' <summary>

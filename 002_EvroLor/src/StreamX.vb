@@ -14,7 +14,7 @@ Public Module StreamX
         If count < 0 AndAlso readStream.CanSeek Then count = readStream.Length - readStream.Position
         If count >= 0 Then
             ' Wenn die zu lesende Byteanzahl bekannt ist
-            Do
+            Do While Not count = 0
                 ' The last chunk shrinks so that no bytes beyond count are read. For example,
                 ' count 40000 with the default 32767 buffer reads 32767 and then 7233.
                 If count < bufSize Then bufSize = CInt(count)
@@ -24,7 +24,7 @@ Public Module StreamX
                 If read = 0 Then Throw New ArgumentException("Die angegebene Anzahl Bytes konnte nicht aus dem Lese-Stream gelesen werden", "readStream + count")
                 count -= read
                 writeStream.Write(buf, 0, read)
-            Loop While Not count = 0
+            Loop
 
         Else
             ' Wenn die restliche Länge unbekannt ist

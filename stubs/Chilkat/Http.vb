@@ -10,13 +10,10 @@ Namespace Chilkat
             Return False
         End Function
 
-        ''' <summary>
-        ''' Backslashes in the url are taken as slashes.
-        ''' </summary>
         Public Function Download(ByVal url As String, ByVal localPath As String) As Boolean
             Return Attempt(Sub()
                                Using client As New Net.WebClient
-                                   client.DownloadFile(url.Replace("\", "/"), localPath)
+                                   client.DownloadFile(url, localPath)
                                End Using
                            End Sub, LastErrorText)
         End Function
@@ -27,7 +24,7 @@ Namespace Chilkat
         Public Function GetHead(ByVal url As String) As HttpResponse
             Dim head As HttpResponse = Nothing
             Attempt(Sub()
-                        Dim request As Net.HttpWebRequest = CType(Net.WebRequest.Create(url.Replace("\", "/")), Net.HttpWebRequest)
+                        Dim request As Net.HttpWebRequest = CType(Net.WebRequest.Create(url), Net.HttpWebRequest)
                         request.Method = "HEAD"
                         Using response As Net.HttpWebResponse = CType(request.GetResponse(), Net.HttpWebResponse)
                             head = New HttpResponse With {.Date = response.LastModified}

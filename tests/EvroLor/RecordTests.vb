@@ -18,7 +18,7 @@ Public Class ArticleRecordTests
         Assert.Equal(0D, art.GetValue("price"))
         Assert.Equal(3, art.GetValue("articletype"))
         Assert.Equal("Ohne Warengruppe", art.GetValue("warengruppe"))
-        Assert.Equal(20D, art.GetValue("vat"))
+        Assert.Equal(19.6D, art.GetValue("vat"))
         Assert.Equal("Stck", art.GetValue("einheit"))
         art.SetValue("einheit", " 250ml ")
         Assert.Equal("250ml", art.entity)
@@ -101,6 +101,8 @@ Public Class BookingTests
         Assert.Equal(3, income.GetValue("EmployeeId"))
         Assert.Equal(EProductKind.product, income.PositionList(0).GetValue("productKind"))
         Assert.Equal(12D, pos.GetValue("price"))
+        income.SetValue("byBankTransferOrDebit", 30D)
+        Assert.Equal(30D, income.GetValue("ByBankTransferOrDebit"))
         Assert.Throws(Of OverflowException)(Sub() pos.SetValue("productKind", 300))
         pos.clear()
         Assert.Equal(EProductKind.service, pos.productKind)
@@ -117,6 +119,9 @@ Public Class BookingTests
         expense.SetValue("description", "Miete")
         Dim pos As New CExpensePositionData(6)
         pos.SetValue("value", 19.99D)
+        pos.SetValue("description", "Strom")
+        pos.SetValue("contraAccount", "4200")
+        Assert.Equal({"Strom", "4200"}, {pos.GetValue("description"), pos.GetValue("contraAccount")})
         expense.Add(pos)
         Assert.Equal(4, expense.GetValue("id"))
         Assert.Equal(6, expense.PositionList(0).GetValue("id"))
@@ -162,6 +167,10 @@ Public Class StreamAndProgressTests
         target = New IO.MemoryStream
         StreamX.WriteTo(source, target, 40)
         Assert.Equal(40, target.Length)
+        source.Position = 100
+        target = New IO.MemoryStream
+        StreamX.WriteTo(source, target)
+        Assert.Equal(0, target.Length)
         source.Position = 90
         Assert.Throws(Of ArgumentException)(Sub() StreamX.WriteTo(source, New IO.MemoryStream, 20))
     End Sub
