@@ -314,10 +314,7 @@ Public Class DlgPMColorFormula
                 If row >= 0 Then
                     colorTab.UpdateRow(row, line)
 
-                    Dim act As Integer = row
-                    If act >= 0 Then
-                        SaveColorPart(currentColorFormula.colors.Item(act))
-                    End If
+                    SaveColorPart(currentColorFormula.colors.Item(row))
                 End If
             End If
         End If

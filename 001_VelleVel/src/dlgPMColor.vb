@@ -323,11 +323,7 @@ Public Class DlgPMColor
         colorTab.UpdateRow(row, content)
 
         ' The part of the row just written, which is not the selected row when the focus moves on.
-        Dim i As Integer = row
-
-        If i >= 0 Then
-            SaveColorPart(currentColorFormula.colors(i))
-        End If
+        SaveColorPart(currentColorFormula.colors(row))
 
     End Sub
 
