@@ -26,9 +26,9 @@ Public Class DlgColorBarSelector
     Private alpha As Double
     Private _palette As colorPalette
     ''' <summary>
-    ''' ccc is the Flash Back panel shown under the mouse, and marked is the last clicked panel.
+    ''' hoverPanel is the Flash Back panel shown under the mouse, and marked is the last clicked panel.
     ''' </summary>
-    Private ccc As DevExpress.XtraEditors.PanelControl
+    Private hoverPanel As DevExpress.XtraEditors.PanelControl
     Private marked As DevExpress.XtraEditors.PanelControl
 
 #End Region
@@ -71,7 +71,7 @@ Public Class DlgColorBarSelector
 
         ' OK is returned only when all three private fields are set. Only chart clicks and the
         ' tone popup set them; typing or picking in the combo boxes does not.
-        If (theColor = "") = False AndAlso (theSeries = "") = False AndAlso (theTone = "") = False Then
+        If theColor <> "" AndAlso theSeries <> "" AndAlso theTone <> "" Then
             Me.DialogResult = Windows.Forms.DialogResult.OK
         Else
             Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
@@ -84,18 +84,18 @@ Public Class DlgColorBarSelector
         Me.Close()
     End Sub
 
-    Private Sub PictureBox1_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles theColorPalette.MouseMove, PmShinesPalette.MouseMove, FlashBackPalette.MouseMove
+    Private Sub Palette_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles theColorPalette.MouseMove, PmShinesPalette.MouseMove, FlashBackPalette.MouseMove
         ' The centre comes from theColorPalette for all three charts, which share the 555 x 563
         ' size. X is 563 / 2 = 281.5 and Y is 555 / 2 = 277.5; the Integer conversion rounds these
         ' to 282 and 278.
-        Dim center_ As Point = New Point(theColorPalette.Height / 2, theColorPalette.Width / 2)
+        Dim center As Point = New Point(theColorPalette.Height / 2, theColorPalette.Width / 2)
         mpos.X = e.X
         mpos.Y = e.Y
 
-        radius = Math.Sqrt((center_.X - e.X) ^ 2 + (center_.Y - e.Y) ^ 2)
+        radius = Math.Sqrt((center.X - e.X) ^ 2 + (center.Y - e.Y) ^ 2)
         ' The angle points from the mouse to the centre and runs from -180 to 180. A mouse left of
         ' centre gives 0, right of centre gives ±180, and above centre gives positive values.
-        alpha = Math.Atan2((center_.Y - e.Y), (center_.X - e.X))
+        alpha = Math.Atan2((center.Y - e.Y), (center.X - e.X))
 
         ' The coordinate readout updates only while its panel is visible; the designer hides it.
         If helpmepanel.Visible Then
@@ -114,24 +114,24 @@ Public Class DlgColorBarSelector
             If (Y >= 0 AndAlso Y <= 2) AndAlso X >= 0 AndAlso X <= 2 Then
                 Dim idx As Integer = Y * 3 + X + 1
                 Dim s As String = String.Format("p{0}", idx)
-                Dim cc As System.Windows.Forms.Control() = Me.Controls.Find(s, True)
-                If cc.Length = 1 Then
+                Dim found As System.Windows.Forms.Control() = Me.Controls.Find(s, True)
+                If found.Length = 1 Then
                     ' The hover panel changes only when the mouse enters another cell. A bordered
                     ' panel is the clicked one, so it stays visible.
-                    If (Not ccc Is Nothing AndAlso Not cc(0).Name = ccc.Name) OrElse ccc Is Nothing Then
-                        If Not ccc Is Nothing Then
-                            If ccc.BorderStyle = BorderStyles.NoBorder Then
-                                ccc.Visible = False
+                    If (Not hoverPanel Is Nothing AndAlso Not found(0).Name = hoverPanel.Name) OrElse hoverPanel Is Nothing Then
+                        If Not hoverPanel Is Nothing Then
+                            If hoverPanel.BorderStyle = BorderStyles.NoBorder Then
+                                hoverPanel.Visible = False
                             End If
                         End If
-                        cc(0).Visible = True
-                        ccc = cc(0)
+                        found(0).Visible = True
+                        hoverPanel = found(0)
                     End If
                 End If
             Else
-                If Not ccc Is Nothing Then
-                    If ccc.BorderStyle = BorderStyles.NoBorder Then
-                        ccc.Visible = False
+                If Not hoverPanel Is Nothing Then
+                    If hoverPanel.BorderStyle = BorderStyles.NoBorder Then
+                        hoverPanel.Visible = False
                     End If
                 End If
             End If
@@ -152,13 +152,13 @@ Public Class DlgColorBarSelector
                     marked.BorderStyle = BorderStyles.NoBorder
                     marked.Visible = False
                 End If
-                If Not ccc Is Nothing Then
-                    ccc.Visible = False
+                If Not hoverPanel Is Nothing Then
+                    hoverPanel.Visible = False
                 End If
         End Select
     End Sub
 
-    Private Sub PictureBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles theColorPalette.Click, PmShinesPalette.Click, FlashBackPalette.Click
+    Private Sub Palette_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles theColorPalette.Click, PmShinesPalette.Click, FlashBackPalette.Click
         Try
             Dim yphi As Double = (360 * alpha) / (2 * Math.PI)
             Select Case palette
@@ -207,16 +207,16 @@ Public Class DlgColorBarSelector
                             ' The clicked hover panel gets a HotFlat border. MouseMove hides only
                             ' borderless panels, so this keeps the mark on screen.
                             If Not marked Is Nothing Then
-                                If ccc Is Nothing OrElse _
-                                (Not ccc Is Nothing AndAlso Not marked.Name = ccc.Name) Then
+                                If hoverPanel Is Nothing OrElse _
+                                (Not hoverPanel Is Nothing AndAlso Not marked.Name = hoverPanel.Name) Then
                                     marked.BorderStyle = BorderStyles.NoBorder
                                     marked.Visible = False
-                                    marked = ccc
+                                    marked = hoverPanel
                                     marked.BorderStyle = BorderStyles.HotFlat
                                 End If
                             End If
                             If marked Is Nothing Then
-                                marked = ccc
+                                marked = hoverPanel
                                 marked.BorderStyle = BorderStyles.HotFlat
                             End If
                         Else
@@ -461,7 +461,6 @@ Public Class DlgColorBarSelector
                 Next
                 edColor.Text = colors(0)
             End If
-            comboItems = Nothing
         Catch ex As Exception
 
         End Try
@@ -483,7 +482,6 @@ Public Class DlgColorBarSelector
                 edTone.Text = tones(0)
 
             End If
-            comboItems = Nothing
         Catch ex As Exception
         End Try
     End Sub
@@ -498,7 +496,6 @@ Public Class DlgColorBarSelector
                     comboItems.Add(_item)
                 Next
             End If
-            comboItems = Nothing
 
             ' This matches the tab the designer selects first, because SelectedPageChanged is not
             ' raised for that tab.
@@ -532,8 +529,8 @@ Public Class DlgColorBarSelector
     Private Sub edToneMenu_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles edToneMenu.MouseMove
         ' Hovering selects the row under the mouse, so a click takes that row. For example, e.Y =
         ' 30 with ItemHeight 14 gives index 2.
-        Dim padding As Integer = Math.Floor(e.Y / edToneMenu.ItemHeight)
-        edToneMenu.SelectedIndex = padding
+        Dim row As Integer = Math.Floor(e.Y / edToneMenu.ItemHeight)
+        edToneMenu.SelectedIndex = row
     End Sub
 
     Private Sub edToneMenu_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles edToneMenu.Leave
