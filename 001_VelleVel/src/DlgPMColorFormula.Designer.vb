@@ -22,8 +22,8 @@ Partial Class DlgPMColorFormula
         Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(DlgPMColorFormula))
         Me.RibbonControl = New DevExpress.XtraBars.Ribbon.RibbonControl()
-        Me.BarButtonItem1 = New DevExpress.XtraBars.BarButtonItem()
-        Me.BarButtonItem2 = New DevExpress.XtraBars.BarButtonItem()
+        Me.RBarOK = New DevExpress.XtraBars.BarButtonItem()
+        Me.RBarCancel = New DevExpress.XtraBars.BarButtonItem()
         Me.RBarNewFormula = New DevExpress.XtraBars.BarButtonItem()
         Me.RBarDeleteFormula = New DevExpress.XtraBars.BarButtonItem()
         Me.RBarDelIng = New DevExpress.XtraBars.BarButtonItem()
@@ -61,7 +61,7 @@ Partial Class DlgPMColorFormula
         Me.PanelColorPart = New DevExpress.XtraEditors.PanelControl()
         Me.edIngAmountBar = New DevExpress.XtraEditors.TrackBarControl()
         Me.edIngAmountVal = New DevExpress.XtraEditors.SpinEdit()
-        Me.SimpleButton1 = New DevExpress.XtraEditors.SimpleButton()
+        Me.cmdColorBars = New DevExpress.XtraEditors.SimpleButton()
         Me.edIngSeries = New DevExpress.XtraEditors.ComboBoxEdit()
         Me.LabelControl6 = New DevExpress.XtraEditors.LabelControl()
         Me.LabelControl4 = New DevExpress.XtraEditors.LabelControl()
@@ -167,7 +167,7 @@ Partial Class DlgPMColorFormula
         'RibbonControl
         '
         Me.RibbonControl.ApplicationIcon = Nothing
-        Me.RibbonControl.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.BarButtonItem1, Me.BarButtonItem2, Me.RBarNewFormula, Me.RBarDeleteFormula, Me.RBarDelIng, Me.BarButtonItem7, Me.BarButtonItem8, Me.BarButtonItem9, Me.BarButtonItem10, Me.BarButtonItem11, Me.BarSubItem2, Me.BarButtonItem12, Me.BarSubItem3, Me.BarButtonItem13, Me.BarButtonItem14, Me.BarButtonItem15, Me.BarButtonItem16, Me.BarButtonItem17, Me.BarButtonItem18, Me.BarButtonItem19, Me.BarButtonItem20, Me.BarButtonItem21, Me.BarButtonItem22, Me.BarButtonItem23, Me.RBarNewIng, Me.RBarCalculate})
+        Me.RibbonControl.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.RBarOK, Me.RBarCancel, Me.RBarNewFormula, Me.RBarDeleteFormula, Me.RBarDelIng, Me.BarButtonItem7, Me.BarButtonItem8, Me.BarButtonItem9, Me.BarButtonItem10, Me.BarButtonItem11, Me.BarSubItem2, Me.BarButtonItem12, Me.BarSubItem3, Me.BarButtonItem13, Me.BarButtonItem14, Me.BarButtonItem15, Me.BarButtonItem16, Me.BarButtonItem17, Me.BarButtonItem18, Me.BarButtonItem19, Me.BarButtonItem20, Me.BarButtonItem21, Me.BarButtonItem22, Me.BarButtonItem23, Me.RBarNewIng, Me.RBarCalculate})
         Me.RibbonControl.Location = New System.Drawing.Point(0, 0)
         Me.RibbonControl.MaxItemId = 29
         Me.RibbonControl.Name = "RibbonControl"
@@ -176,19 +176,19 @@ Partial Class DlgPMColorFormula
         Me.RibbonControl.Size = New System.Drawing.Size(964, 148)
         Me.RibbonControl.StatusBar = Me.RibbonStatusBar
         '
-        'BarButtonItem1
+        'RBarOK
         '
-        Me.BarButtonItem1.Caption = "Übernehmen"
-        Me.BarButtonItem1.Id = 0
-        Me.BarButtonItem1.LargeGlyph = CType(resources.GetObject("BarButtonItem1.LargeGlyph"), System.Drawing.Image)
-        Me.BarButtonItem1.Name = "BarButtonItem1"
+        Me.RBarOK.Caption = "Übernehmen"
+        Me.RBarOK.Id = 0
+        Me.RBarOK.LargeGlyph = CType(resources.GetObject("RBarOK.LargeGlyph"), System.Drawing.Image)
+        Me.RBarOK.Name = "RBarOK"
         '
-        'BarButtonItem2
+        'RBarCancel
         '
-        Me.BarButtonItem2.Caption = "Abbruch"
-        Me.BarButtonItem2.Id = 1
-        Me.BarButtonItem2.LargeGlyph = CType(resources.GetObject("BarButtonItem2.LargeGlyph"), System.Drawing.Image)
-        Me.BarButtonItem2.Name = "BarButtonItem2"
+        Me.RBarCancel.Caption = "Abbruch"
+        Me.RBarCancel.Id = 1
+        Me.RBarCancel.LargeGlyph = CType(resources.GetObject("RBarCancel.LargeGlyph"), System.Drawing.Image)
+        Me.RBarCancel.Name = "RBarCancel"
         '
         'RBarNewFormula
         '
@@ -350,8 +350,8 @@ Partial Class DlgPMColorFormula
         '
         'RibbonPageGroup1
         '
-        Me.RibbonPageGroup1.ItemLinks.Add(Me.BarButtonItem1)
-        Me.RibbonPageGroup1.ItemLinks.Add(Me.BarButtonItem2)
+        Me.RibbonPageGroup1.ItemLinks.Add(Me.RBarOK)
+        Me.RibbonPageGroup1.ItemLinks.Add(Me.RBarCancel)
         Me.RibbonPageGroup1.Name = "RibbonPageGroup1"
         Me.RibbonPageGroup1.ShowCaptionButton = False
         Me.RibbonPageGroup1.Text = "Allgemein"
@@ -437,7 +437,7 @@ Partial Class DlgPMColorFormula
         Me.PanelColorPart.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.Simple
         Me.PanelColorPart.Controls.Add(Me.edIngAmountBar)
         Me.PanelColorPart.Controls.Add(Me.edIngAmountVal)
-        Me.PanelColorPart.Controls.Add(Me.SimpleButton1)
+        Me.PanelColorPart.Controls.Add(Me.cmdColorBars)
         Me.PanelColorPart.Controls.Add(Me.edIngSeries)
         Me.PanelColorPart.Controls.Add(Me.LabelControl6)
         Me.PanelColorPart.Controls.Add(Me.LabelControl4)
@@ -477,13 +477,13 @@ Partial Class DlgPMColorFormula
         Me.edIngAmountVal.Size = New System.Drawing.Size(69, 20)
         Me.edIngAmountVal.TabIndex = 3
         '
-        'SimpleButton1
+        'cmdColorBars
         '
-        Me.SimpleButton1.Image = CType(resources.GetObject("SimpleButton1.Image"), System.Drawing.Image)
-        Me.SimpleButton1.Location = New System.Drawing.Point(383, 19)
-        Me.SimpleButton1.Name = "SimpleButton1"
-        Me.SimpleButton1.Size = New System.Drawing.Size(41, 39)
-        Me.SimpleButton1.TabIndex = 2
+        Me.cmdColorBars.Image = CType(resources.GetObject("cmdColorBars.Image"), System.Drawing.Image)
+        Me.cmdColorBars.Location = New System.Drawing.Point(383, 19)
+        Me.cmdColorBars.Name = "cmdColorBars"
+        Me.cmdColorBars.Size = New System.Drawing.Size(41, 39)
+        Me.cmdColorBars.TabIndex = 2
         '
         'edIngSeries
         '
@@ -1042,8 +1042,8 @@ Partial Class DlgPMColorFormula
     Friend WithEvents ClientPanel As DevExpress.XtraEditors.PanelControl
     Friend WithEvents PanelControl1 As DevExpress.XtraEditors.PanelControl
     Friend WithEvents PictureEdit1 As DevExpress.XtraEditors.PictureEdit
-    Friend WithEvents BarButtonItem1 As DevExpress.XtraBars.BarButtonItem
-    Friend WithEvents BarButtonItem2 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents RBarOK As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents RBarCancel As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents RBarNewFormula As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents RBarDeleteFormula As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents RibbonPageGroup2 As DevExpress.XtraBars.Ribbon.RibbonPageGroup
@@ -1076,7 +1076,7 @@ Partial Class DlgPMColorFormula
     Friend WithEvents edIngTone As DevExpress.XtraEditors.ComboBoxEdit
     Friend WithEvents edIngColor As DevExpress.XtraEditors.ComboBoxEdit
     Friend WithEvents edIngAmountVal As DevExpress.XtraEditors.SpinEdit
-    Friend WithEvents SimpleButton1 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdColorBars As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents LabelControl4 As DevExpress.XtraEditors.LabelControl
     Friend WithEvents edIngAmountEntity As DevExpress.XtraEditors.ComboBoxEdit
     Friend WithEvents edColorAmountVal As DevExpress.XtraEditors.SpinEdit

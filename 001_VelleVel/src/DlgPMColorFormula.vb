@@ -51,26 +51,25 @@ Public Class DlgPMColorFormula
                     t.Add(a)
                 Next
             End If
-            t = Nothing
 
             ' init color formula
-            Dim diffrentKeys As New List(Of String)
-            diffrentKeys.Add("series")
-            diffrentKeys.Add("color")
-            diffrentKeys.Add("tone")
-            diffrentKeys.Add("amount")
-            diffrentKeys.Add("entity")
+            Dim columnKeys As New List(Of String)
+            columnKeys.Add("series")
+            columnKeys.Add("color")
+            columnKeys.Add("tone")
+            columnKeys.Add("amount")
+            columnKeys.Add("entity")
 
-            Dim diffrentHeads As New List(Of String)
-            diffrentHeads.Add("Serie")
-            diffrentHeads.Add("Farbe")
-            diffrentHeads.Add("Farbton")
-            diffrentHeads.Add("Menge")
-            diffrentHeads.Add("Einh.")
+            Dim columnHeads As New List(Of String)
+            columnHeads.Add("Serie")
+            columnHeads.Add("Farbe")
+            columnHeads.Add("Farbton")
+            columnHeads.Add("Menge")
+            columnHeads.Add("Einh.")
 
             ' These keys must match the names passed to GetRowColumnValue, and their order must
             ' match the line lists built in addIngredientToList and saveIngredientToList.
-            colorTab = New CMultiColumnSimpleGrid(ColorGrid, diffrentKeys, diffrentHeads)
+            colorTab = New CMultiColumnSimpleGrid(ColorGrid, columnKeys, columnHeads)
             colorTab.WidthColumn("amount", 50)
             colorTab.WidthColumn("entity", 50)
             colorTab.AllowSortAllColumns(DevExpress.Utils.DefaultBoolean.False)
@@ -129,17 +128,17 @@ Public Class DlgPMColorFormula
         End If
     End Sub
 
-    Private Sub BarButtonItem1_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem1.ItemClick
+    Private Sub RBarOK_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles RBarOK.ItemClick
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
 
-    Private Sub BarButtonItem2_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem2.ItemClick
+    Private Sub RBarCancel_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles RBarCancel.ItemClick
         Me.DialogResult = Windows.Forms.DialogResult.Cancel
         Me.Close()
     End Sub
 
-    Private Sub SimpleButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SimpleButton1.Click
+    Private Sub cmdColorBars_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdColorBars.Click
 
         Using d As New DlgColorBarSelector()
             ' Only OK copies series, colour and tone from the picker.
@@ -164,7 +163,6 @@ Public Class DlgPMColorFormula
                 Next
                 edIngColor.Text = colors(0)
             End If
-            c = Nothing
 
             ' Runs after the colour list is rebuilt, so the grid row receives the new series
             ' together with that series' first colour.
@@ -190,7 +188,6 @@ Public Class DlgPMColorFormula
                 Next
                 edIngTone.Text = tones(0)
             End If
-            c = Nothing
 
             saveCurrentIngredientToList()
 
@@ -406,11 +403,11 @@ Public Class DlgPMColorFormula
 
         ' Neue Formula => neuer Eintrag in die Liste auflisten
         ' und neu einlooooooden
-        Dim neufo As New PMColorFormula
-        receipe.Add(neufo)
-        edColors.Items.Add(neufo.ToString())
+        Dim newFormula As New PMColorFormula
+        receipe.Add(newFormula)
+        edColors.Items.Add(newFormula.ToString())
         edColors.SelectedIndex = edColors.ItemCount - 1
-        currentColorFormula = neufo
+        currentColorFormula = newFormula
         updating = False
         ' Called directly because the SelectedIndexChanged handler skipped its reload while
         ' updating was True.

@@ -58,7 +58,7 @@ Partial Class DlgPMColor
         Me.PanelColorPart = New DevExpress.XtraEditors.PanelControl
         Me.edIngAmountBar = New DevExpress.XtraEditors.TrackBarControl
         Me.edIngAmountVal = New DevExpress.XtraEditors.SpinEdit
-        Me.SimpleButton1 = New DevExpress.XtraEditors.SimpleButton
+        Me.cmdColorBars = New DevExpress.XtraEditors.SimpleButton
         Me.edIngSeries = New DevExpress.XtraEditors.ComboBoxEdit
         Me.LabelControl6 = New DevExpress.XtraEditors.LabelControl
         Me.LabelControl4 = New DevExpress.XtraEditors.LabelControl
@@ -387,7 +387,7 @@ Partial Class DlgPMColor
         Me.PanelColorPart.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.Simple
         Me.PanelColorPart.Controls.Add(Me.edIngAmountBar)
         Me.PanelColorPart.Controls.Add(Me.edIngAmountVal)
-        Me.PanelColorPart.Controls.Add(Me.SimpleButton1)
+        Me.PanelColorPart.Controls.Add(Me.cmdColorBars)
         Me.PanelColorPart.Controls.Add(Me.edIngSeries)
         Me.PanelColorPart.Controls.Add(Me.LabelControl6)
         Me.PanelColorPart.Controls.Add(Me.LabelControl4)
@@ -428,13 +428,13 @@ Partial Class DlgPMColor
         Me.edIngAmountVal.Size = New System.Drawing.Size(69, 20)
         Me.edIngAmountVal.TabIndex = 3
         '
-        'SimpleButton1
+        'cmdColorBars
         '
-        Me.SimpleButton1.Image = CType(resources.GetObject("SimpleButton1.Image"), System.Drawing.Image)
-        Me.SimpleButton1.Location = New System.Drawing.Point(383, 19)
-        Me.SimpleButton1.Name = "SimpleButton1"
-        Me.SimpleButton1.Size = New System.Drawing.Size(41, 39)
-        Me.SimpleButton1.TabIndex = 2
+        Me.cmdColorBars.Image = CType(resources.GetObject("cmdColorBars.Image"), System.Drawing.Image)
+        Me.cmdColorBars.Location = New System.Drawing.Point(383, 19)
+        Me.cmdColorBars.Name = "cmdColorBars"
+        Me.cmdColorBars.Size = New System.Drawing.Size(41, 39)
+        Me.cmdColorBars.TabIndex = 2
         '
         'edIngSeries
         '
@@ -894,7 +894,7 @@ Partial Class DlgPMColor
     Friend WithEvents edIngTone As DevExpress.XtraEditors.ComboBoxEdit
     Friend WithEvents edIngColor As DevExpress.XtraEditors.ComboBoxEdit
     Friend WithEvents edIngAmountVal As DevExpress.XtraEditors.SpinEdit
-    Friend WithEvents SimpleButton1 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmdColorBars As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents LabelControl4 As DevExpress.XtraEditors.LabelControl
     Friend WithEvents edIngAmountEntity As DevExpress.XtraEditors.ComboBoxEdit
     Friend WithEvents edIngSeries As DevExpress.XtraEditors.ComboBoxEdit

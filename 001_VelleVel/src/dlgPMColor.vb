@@ -41,7 +41,7 @@ Public Class DlgPMColor
         InitializeComponent()
     End Sub
 
-    Private Sub DlgPMColorFormula_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub DlgPMColor_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         Try
             '===============================================================
@@ -154,7 +154,7 @@ Public Class DlgPMColor
         Me.Close()
     End Sub
 
-    Private Sub SimpleButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SimpleButton1.Click
+    Private Sub cmdColorBars_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdColorBars.Click
         Using dlgColorBars As New DlgColorBarSelector
             ' The editors change only when the selector is confirmed.
             If dlgColorBars.ShowDialog = Windows.Forms.DialogResult.OK Then

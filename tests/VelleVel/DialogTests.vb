@@ -106,7 +106,7 @@ Public Class DialogTests
                         UserClick(s.edToneMenu, 5, 2 * s.edToneMenu.ItemHeight + 5)
                         s.cmdOK.PerformClick()
                     End Sub)
-                d.SimpleButton1.PerformClick()
+                d.cmdColorBars.PerformClick()
                 Assert.Equal({"Glanzfarbe", "Violett", "9/6 Lichtblond Violett"}, {d.edIngSeries.Text, d.edIngColor.Text, d.edIngTone.Text})
                 d.RBarOK.PerformClick()
             End Sub).Colors.Single()
@@ -139,7 +139,7 @@ Public Class DialogTests
             ' Abbruch itself closes the editor; closing it otherwise would also answer Cancel.
             WhenShown(Of DlgPMColorFormula)(
                 Sub(e)
-                    e.BarButtonItem2.PerformClick()
+                    e.RBarCancel.PerformClick()
                     Assert.Equal(DialogResult.Cancel, e.DialogResult)
                 End Sub)
             Assert.Equal(DialogResult.Cancel, d.ShowDialog())
@@ -176,6 +176,6 @@ Public Class DialogTests
         d.edClrDevFlag.Checked = True
         d.RBarDeleteFormula.PerformClick()
         Assert.Equal({"", "False", "True"}, {d.edIngSeries.Text, d.PanelColorPart.Enabled.ToString(), d.Visible.ToString()})
-        d.BarButtonItem1.PerformClick()
+        d.RBarOK.PerformClick()
     End Sub
 End Class
