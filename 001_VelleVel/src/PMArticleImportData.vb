@@ -275,10 +275,10 @@ Public Class PMArticleImportData
     Private Sub SetEntity(pmname As String)
 
         Dim list() As String = Split(pmname, " ")
-        Dim classis As String = list(list.Length - 1)
-        If classis.Contains("ml") OrElse (Right(classis, 1) = "g" AndAlso Val(classis) > 0) OrElse classis.Contains("Gallone") Then
+        Dim lastToken As String = list(list.Length - 1)
+        If lastToken.Contains("ml") OrElse (Right(lastToken, 1) = "g" AndAlso Val(lastToken) > 0) OrElse lastToken.Contains("Gallone") Then
 
-            entity = classis
+            entity = lastToken
         Else
             entity = "Stck"
         End If
@@ -289,12 +289,12 @@ Public Class PMArticleImportData
     Private Sub SetName(pmname As String)
 
         Dim list() As String = Split(pmname, " ")
-        Dim classis As String = list(list.Length - 1)
+        Dim lastToken As String = list(list.Length - 1)
         ' Must test exactly as SetEntity does, so that name and entity split at the same token.
         ' "Shampoo 250ml" gives the name "Shampoo".
-        If classis.Contains("ml") OrElse (Right(classis, 1) = "g" AndAlso Val(classis) > 0) OrElse classis.Contains("Gallone") Then
+        If lastToken.Contains("ml") OrElse (Right(lastToken, 1) = "g" AndAlso Val(lastToken) > 0) OrElse lastToken.Contains("Gallone") Then
 
-            name = pmname.Substring(0, Math.Max(0, pmname.Length - classis.Length - 1))
+            name = pmname.Substring(0, Math.Max(0, pmname.Length - lastToken.Length - 1))
         Else
             name = pmname
         End If
@@ -344,7 +344,6 @@ Public Class PMArticleImportData
     ''' </summary>
     Private Shared Sub InitClassification(cl As List(Of String))
         Dim separator As String = vbTab
-        Dim index As Integer = 0
         Try
             If cl.Count > 0 Then
 
@@ -356,7 +355,6 @@ Public Class PMArticleImportData
                         End If
 
                     End If
-                    index += 1
                 Next
 
             End If

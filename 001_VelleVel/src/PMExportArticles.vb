@@ -90,7 +90,6 @@ Public Class PMExportArticles
             End Try
         Next
         wr.WriteLine(line)
-        line = ""
     End Sub
     Sub exportLine(ByVal art As PMArticleImportData, ByRef wr As System.IO.StreamWriter)
 
@@ -108,7 +107,7 @@ Public Class PMExportArticles
         ' False overwrites an existing file. Encoding.Unicode writes UTF-16 little-endian with a
         ' byte order mark.
         Dim outf As New System.IO.StreamWriter(filename, False, System.Text.Encoding.Unicode)
-        Dim delimit As String = "" & vbTab
+        Dim delimit As String = vbTab
         initexport()  ' Enthält Spaltensuberschriften
 
         Dim val As Object
@@ -127,11 +126,11 @@ Public Class PMExportArticles
         ' One instance is reused for all articles; Assign refills it for each one.
         Dim art As New PMArticleImportData
         ' An empty list produces a file that holds only the header line.
-        For Each aart As CArticleImportData In articles
+        For Each article As CArticleImportData In articles
 
             isfirst = True
 
-            art.Assign(aart)
+            art.Assign(article)
 
             For Each col As String In colnames
                 ' As in exportLine, a column whose GetValue throws is written empty, so the later

@@ -16,7 +16,7 @@ Public Class PMImportArticles
         Dim data As List(Of CArticleImportData)
         Dim folderpath As String = CApplicationPaths.CommonAppDataPath & "\Imports\"
         Dim articleFilename As String = folderpath & articlelist
-        Dim classificationFilename As String = folderpath & articlelist.Replace(".zip", ".txt")
+        Dim textFilename As String = folderpath & articlelist.Replace(".zip", ".txt")
 
         Dim user As String = "FTP_USER"
         Dim pw As String = "FTP_PASSWORD"
@@ -54,7 +54,7 @@ Public Class PMImportArticles
             ftp.disconnect(False)
         End If
 
-        data = ImportArticleData(classificationFilename)
+        data = ImportArticleData(textFilename)
 
         Return data
     End Function
@@ -117,10 +117,9 @@ Public Class PMImportArticles
         Dim data As New List(Of CArticleImportData)
         Dim PMArtikel As PMArticleImportData
         Const separator As String = vbTab
-        Const article_spliter1 As String = ";"
-        Dim article_spliter As String = article_spliter1
-        Dim strArray() As String = Nothing
-        Dim strArray2() As String = Nothing
+        Dim splitter As String = ";"
+        Dim fields() As String = Nothing
+        Dim headers() As String = Nothing
         Dim index As Integer = 0
         Dim k As Integer = 0
         Dim importlist As List(Of String)
@@ -138,9 +137,9 @@ Public Class PMImportArticles
                 ' A tab in the header selects tab for the header and the data rows. Otherwise both
                 ' are split on ";".
                 If importlist(0).Contains(separator) Then
-                    article_spliter = separator
+                    splitter = separator
                 End If
-                strArray2 = Split(importlist(0), article_spliter)
+                headers = Split(importlist(0), splitter)
                 progress = CGlobalProgress.Progress
                 progress.InitProgressBar(importlist.Count)
                 progress.SetComment("Lese Artikel")
@@ -151,18 +150,18 @@ Public Class PMImportArticles
                     If index > 0 Then
 
 
-                        strArray = Split(article, article_spliter)
+                        fields = Split(article, splitter)
                         PMArtikel = New PMArticleImportData
                         k = 0
                         ' Rows shorter than the header leave the trailing fields unset, and extra
                         ' values are ignored. Per-field exceptions are swallowed, so one bad cell
                         ' does not drop the row.
-                        For Each value As String In strArray2
+                        For Each header As String In headers
                             Try
 
 
-                                If (k + 1) <= strArray.Length Then
-                                    PMArtikel.SetValue(value.Trim(" "c), strArray(k))
+                                If (k + 1) <= fields.Length Then
+                                    PMArtikel.SetValue(header.Trim(" "c), fields(k))
                                     k += 1
                                 End If
                             Catch ex As Exception
@@ -181,7 +180,6 @@ Public Class PMImportArticles
                 progress.SetComment("")
                 progress.HideProgressBar()
 
-                progress = Nothing
             End If
 
 
@@ -197,7 +195,6 @@ Public Class PMImportArticles
         Try
             If Not importfile = String.Empty AndAlso System.IO.File.Exists(importfile) Then
                 list = ReadCSV(New FileInfo(importfile))
-                importfile = ""
             End If
         Catch e As Exception
             MsgBox("Es ist ein Fehler aufgetreten. " & vbCr & e.Message, , "Import")
