@@ -155,7 +155,6 @@ Public Class Plugin
                 If f.processingLiquid.used Then
                     retFormula.Developer += add & "Proc Liq:" & f.processingLiquid.ToString()
                 End If
-                f = Nothing
                 Return retFormula
             Else
                 Return Nothing
@@ -344,10 +343,7 @@ Public Class Plugin
     End Function
 
     Public Function menuNames(functionName As String) As System.Collections.Generic.List(Of String) Implements EvroLor.IPluginInterface.menuNames
-        Select Case functionName
-            Case Else
-                Return Nothing
-        End Select
+        Return Nothing
     End Function
 
     Public Function ReportExpenseData() As EvroLor.IStatisticModule Implements EvroLor.IPluginInterface.ReportExpenseData

@@ -21,7 +21,7 @@ Public Class ModStatEmployeeRanking : Inherits System.Windows.Forms.UserControl
     Dim data As List(Of CEmployeeReportData)
 
     Private IncomePerCustomerService As New List(Of Pair)
-    Private IncomePerCustomerProduc As New List(Of Pair)
+    Private IncomePerCustomerProduct As New List(Of Pair)
     Private NewCustomers As New List(Of Pair)
 
     Public Sub New()
@@ -204,8 +204,7 @@ Public Class ModStatEmployeeRanking : Inherits System.Windows.Forms.UserControl
         For i As Integer = 0 To ListHomework.Items.Count - 1
             _Homework.Add(CType(ListHomework.Items(i), String))
         Next
-        Dim report As RepEmployeeRanking = Nothing
-        report = New RepEmployeeRanking(_Platinum, _Gold, _Silver, _Homework, DateFrom, DateUntil)
+        Dim report As New RepEmployeeRanking(_Platinum, _Gold, _Silver, _Homework, DateFrom, DateUntil)
         report.DataSource = dataTab.data
 
         Return report
@@ -257,7 +256,7 @@ Public Class ModStatEmployeeRanking : Inherits System.Windows.Forms.UserControl
             Dim comparer As New PairComparer(CompareDirection.descending)
 
             IncomePerCustomerService.Clear()
-            IncomePerCustomerProduc.Clear()
+            IncomePerCustomerProduct.Clear()
             NewCustomers.Clear()
             Dim percentage As Decimal = 0
             Dim percentageTotal As Decimal = 0
@@ -301,9 +300,9 @@ Public Class ModStatEmployeeRanking : Inherits System.Windows.Forms.UserControl
                     End If
                 End If
                 Dim pair As New Pair(emp.EmployeeDisplayName, percentage)
-                IncomePerCustomerProduc.Add(pair)
+                IncomePerCustomerProduct.Add(pair)
             Next
-            IncomePerCustomerProduc.Sort(comparer)
+            IncomePerCustomerProduct.Sort(comparer)
 
             For Each emp As CEmployeeReportData In data
                 If emp.customerTotal.customerAmount = 0 Then
@@ -334,8 +333,8 @@ Public Class ModStatEmployeeRanking : Inherits System.Windows.Forms.UserControl
                 row.Clear()
                 row.Add(IncomePerCustomerService(i).name)
                 row.Add(String.Format("{0:c2}", IncomePerCustomerService(i).value))
-                row.Add(IncomePerCustomerProduc(i).name)
-                row.Add(String.Format("{0:c2}", IncomePerCustomerProduc(i).value))
+                row.Add(IncomePerCustomerProduct(i).name)
+                row.Add(String.Format("{0:c2}", IncomePerCustomerProduct(i).value))
                 row.Add(NewCustomers(i).name)
                 row.Add(String.Format("{0:p2}", NewCustomers(i).value))
                 dataTab.AddToList(row)
@@ -387,15 +386,15 @@ Public Class ModStatEmployeeRanking : Inherits System.Windows.Forms.UserControl
         columns.Add("NewCustomersName")
         columns.Add("NewCustomersValue")
 
-        Dim R_K_e_columns As New List(Of String)
-        R_K_e_columns.Add("Umsatz/Kunde - DL Ø")
-        R_K_e_columns.Add("Betrag")
-        R_K_e_columns.Add("Umsatz/Kunde - Verkauf Ø")
-        R_K_e_columns.Add("Betrag")
-        R_K_e_columns.Add("Neukundenanteil Ø")
-        R_K_e_columns.Add("%")
+        Dim captions As New List(Of String)
+        captions.Add("Umsatz/Kunde - DL Ø")
+        captions.Add("Betrag")
+        captions.Add("Umsatz/Kunde - Verkauf Ø")
+        captions.Add("Betrag")
+        captions.Add("Neukundenanteil Ø")
+        captions.Add("%")
 
-        dataTab = New CMultiColumnSimpleGrid(RankingGridControl, columns, R_K_e_columns)
+        dataTab = New CMultiColumnSimpleGrid(RankingGridControl, columns, captions)
         dataTab.WidthColumn("IncomePerCustomerServiceValue", 70)
         dataTab.WidthColumn("IncomePerCustomerProductValue", 70)
         dataTab.WidthColumn("NewCustomersValue", 70)

@@ -213,7 +213,7 @@ Public Class pmProducts
         ' Reads with the system ANSI code page, so the file must use it.
         file = New System.IO.StreamReader(fi.FullName, System.Text.Encoding.Default)
         Dim s As New List(Of String)
-        ' Blank lines are kept and will end parsing in Analyse.
+        ' Blank lines are kept; Analyse skips them.
         While (file.Peek() > -1)
             Dim line As String = file.ReadLine()
             s.Add(line)

@@ -7,8 +7,8 @@ Public Class CArticleGroup
         End Get
     End Property
 
-    Public Sub New(ByVal __id As Integer)
-        _id = __id
+    Public Sub New(ByVal id As Integer)
+        _id = id
     End Sub
 
 End Class

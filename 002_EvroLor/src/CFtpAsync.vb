@@ -54,17 +54,14 @@ Public Class CFtpAsync : Inherits CFtp
                 End If
                 If Not Download Then
                     MsgBox(ftp.LastErrorText)
-                    Download = False
                 End If
 
                 If Download Then
                     ' The local file keeps the remote file name and goes into localDirectory.
                     Dim localname As String = String.Format("{0}\{1}", localDirectory, filename)
-                    Dim remotename As String = filename
-                    Download = ftp.AsyncGetFileStart(remotename, localname)
+                    Download = ftp.AsyncGetFileStart(filename, localname)
                     If Not Download Then
                         MsgBox(ftp.LastErrorText)
-                        Download = False
                     End If
                 End If
 
