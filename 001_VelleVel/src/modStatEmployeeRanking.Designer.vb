@@ -52,7 +52,6 @@ Partial Class ModStatEmployeeRanking
         Me.ListHomework = New DevExpress.XtraEditors.ListBoxControl()
         Me.SplitContainerControl1 = New DevExpress.XtraEditors.SplitContainerControl()
         Me.XtraScrollableControl1 = New DevExpress.XtraEditors.XtraScrollableControl()
-        Me.SaveFileDialog = New System.Windows.Forms.SaveFileDialog()
         CType(Me.PictureEdit1.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.PanelControl1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.PanelControl1.SuspendLayout()
@@ -342,6 +341,5 @@ Partial Class ModStatEmployeeRanking
     Friend WithEvents SplitContainerControl1 As DevExpress.XtraEditors.SplitContainerControl
     Friend WithEvents XtraScrollableControl1 As DevExpress.XtraEditors.XtraScrollableControl
     Friend WithEvents DateLabel As DevExpress.XtraEditors.LabelControl
-    Friend WithEvents SaveFileDialog As System.Windows.Forms.SaveFileDialog
 
 End Class

@@ -105,80 +105,45 @@ Public Class ModStatEmployeeRanking : Inherits System.Windows.Forms.UserControl
     End Sub
 
     Public Sub ExportPDF() Implements EvroLor.IStatisticModule.ExportPDF
-        ' FileInfo is used only to take the file name part as the dialog's suggested name. The
-        ' dates use the short date format of the current culture.
-        Dim dftPfad As String = String.Format("{0}{3} {1:d}-{2:d}.pdf", CApplicationPaths.ExportDirectory, DateFrom, DateUntil, ModuleName)
-        Dim Pfad As System.IO.FileInfo = New System.IO.FileInfo(dftPfad)
-        With SaveFileDialog
-            .DefaultExt = "pdf"
-            .InitialDirectory = CApplicationPaths.ExportDirectory
-            .Filter = "PDF Dateien (*.pdf)|*.pdf"
-            .FileName = Pfad.Name
-            .FilterIndex = 1
-            .RestoreDirectory = True
-            If .ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Dim file As System.IO.FileInfo = New System.IO.FileInfo(.FileName)
-                If Not .CheckPathExists Then
-                    IO.Directory.CreateDirectory(file.DirectoryName)
-                End If
-
-                Dim pp = PreparePrint()
-                If pp IsNot Nothing Then
-                    pp.ExportToPdf(.FileName)
-                End If
+        Dim path As String = AskExportPath(Me, "pdf", "PDF Dateien (*.pdf)|*.pdf", 1)
+        If path IsNot Nothing Then
+            Dim pp = PreparePrint()
+            If pp IsNot Nothing Then
+                pp.ExportToPdf(path)
             End If
-        End With
+        End If
     End Sub
 
     Public Sub ExportExcel() Implements EvroLor.IStatisticModule.ExportExcel
-        Dim dftPfad As String = String.Format("{0}{3} {1:d}-{2:d}.xlsx", CApplicationPaths.ExportDirectory, DateFrom, DateUntil, ModuleName)
-        Dim Pfad As System.IO.FileInfo = New System.IO.FileInfo(dftPfad)
-        With SaveFileDialog
-            .DefaultExt = "xlsx"
-            .InitialDirectory = CApplicationPaths.ExportDirectory
-            .Filter = "Excel 97-2003 Dateien (*.xls)|*.xls|Excel ab 2005 Dateien (*.xlsx)|*.xlsx"
-            .FileName = Pfad.Name
-            ' Index 2 preselects the xlsx entry of the filter.
-            .FilterIndex = 2
-            .RestoreDirectory = True
-            If .ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Dim file As System.IO.FileInfo = New System.IO.FileInfo(.FileName)
-                If Not .CheckPathExists Then
-                    IO.Directory.CreateDirectory(file.DirectoryName)
-                End If
-
-                Dim pp = PreparePrint()
-                If pp IsNot Nothing Then
-                    ' The comparison is exact, so only a lower-case ".xls" selects the older
-                    ' format. Every other extension is written as xlsx.
-                    If file.Extension = ".xls" Then
-                        pp.ExportToXls(.FileName)
-                    Else
-                        pp.ExportToXlsx(.FileName)
-                    End If
+        ' Index 2 preselects the xlsx entry of the filter.
+        Dim path As String = AskExportPath(Me, "xlsx", "Excel 97-2003 Dateien (*.xls)|*.xls|Excel ab 2005 Dateien (*.xlsx)|*.xlsx", 2)
+        If path IsNot Nothing Then
+            Dim pp = PreparePrint()
+            If pp IsNot Nothing Then
+                ' The comparison is exact, so only a lower-case ".xls" selects the older
+                ' format. Every other extension is written as xlsx.
+                If New IO.FileInfo(path).Extension = ".xls" Then
+                    pp.ExportToXls(path)
+                Else
+                    pp.ExportToXlsx(path)
                 End If
             End If
-        End With
+        End If
     End Sub
 
     ''' <summary>
-    ''' This writes to the default export path without a dialog and returns that path, creating the
-    ''' directory first if needed.
+    ''' This writes to the default export path without a dialog and returns that path; ExportDirectory
+    ''' creates the directory.
     ''' </summary>
     Public Function ExportPDFNoDialog() As String Implements EvroLor.IStatisticModule.ExportPDFNoDialog
-        Dim dftPfad As String = String.Format("{0}{3} {1:d}-{2:d}.pdf", CApplicationPaths.ExportDirectory, DateFrom, DateUntil, ModuleName)
-        Dim Pfad As System.IO.FileInfo = New System.IO.FileInfo(dftPfad)
-
-        If Not IO.Directory.Exists(Pfad.DirectoryName) Then
-            IO.Directory.CreateDirectory(Pfad.DirectoryName)
-        End If
+        Dim path As String = DefaultExportPath(Me, "pdf")
 
         Dim pp = PreparePrint()
         If pp IsNot Nothing Then
-            pp.ExportToPdf(dftPfad)
+            pp.ExportToPdf(path)
         End If
 
-        Return dftPfad
+        Return path
     End Function
 
 
